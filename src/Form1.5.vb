@@ -1,0 +1,1021 @@
+Imports System.Runtime.InteropServices
+Imports System.Runtime.InteropServices.Marshal
+Imports System.Drawing.Imaging
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Setting SelectedIndex here raises CBCaptureMode_SelectedIndexChanged before m_DeviceHandle
+    ''' is set. Index 0 maps to mode 0, which returns before any device call, so this is harmless
+    ''' before a device exists.
+    ''' </summary>
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Me.CBCaptureMode.SelectedIndex = 0
+        'init member vars
+        m_DeviceHandle = -1
+        TxtBoxProductName.Text = ""
+        TxtBoxFirmwareVer.Text = ""
+        Me.CBCaptureCallback.SelectedIndex = 0
+        TxtBoxImageInfo.Text = ""
+        m_ImageWidth = 0
+        m_ImageHeight = 0
+        m_PreviewStopped = True
+        CBAutoCapture.Enabled = True
+
+        TxtBoxMSG.Text = "Initialize the scanner device first"
+        Me.CBRollCaptureOptionsProfile.SelectedIndex = 0
+        Me.CBRollCaptureOptionsDirection.SelectedIndex = 0
+        TxtBoxRollTimeout.Text = 0
+        CBAutoCaptureOption.SelectedIndex = 0
+        TxtBoxReductionLevel.Text = 0
+        CBKey.SelectedIndex = 0
+        CBKeyCallBack.SelectedIndex = 0
+
+        CBKey.SelectedIndex = 0
+        CBKeyCallBack.SelectedIndex = 0
+
+        CBModeLED.SelectedIndex = 0
+
+        CBFingerLEDIdx.SelectedIndex = 0
+        CBFingerLEDColor.SelectedIndex = 0
+        CBStatusLED.SelectedIndex = 0
+
+        CBBeep.SelectedIndex = 0
+        customCaptX.Text = "0"
+        customCaptY.Text = "0"
+        customCaptW.Text = "1"
+        customCaptH.Text = "1"
+
+        ' These delegates are kept in fields, so they stay reachable for as long as the form does
+        ' while the native library may call them. A delegate held only in a local can be collected
+        ' while native code still holds its pointer.
+        previewCallback = New RS_SDK.RSRawCaptureCallback(AddressOf PreviewDataCallback)
+        advPreviewCallback = New RS_SDK.RSAdvPreviewCallback(AddressOf advPreviewDataCallback)
+        captureCallback = New RS_SDK.RSRawCaptureCallback(AddressOf RawCaptureCallback)
+    End Sub
+
+    Private Sub Form1_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+        Dim ResultValue As Integer
+
+        ' The view window is stopped only if a preview is running. The device handle is released
+        ' for every device afterwards either way.
+        If m_PreviewStopped <> True Then
+            ResultValue = RS_SDK.RS_StopViewWindow(m_DeviceHandle)
+            If ResultValue <> 0 Then
+                Dim ErrorString As String = ""
+                RS_GetErrString(ResultValue, ErrorString)
+                Me.TxtBoxMSG.Text = ErrorString
+            End If
+        End If
+
+        'Release the resource, if you can, it is best to explicitly call RS_ExitDevice on the handle UI uses previously before closing the app
+        'it could free up resources for other apps, rather than leaving it to garbage collector
+        RS_SDK.RS_ExitAllDevices()
+    End Sub
+
+    '// RS_GetErrString
+    '// Get error string from errorCode
+    '// Input :
+    '//		errorCode : error code
+    '// Output : 
+    '//		errorMsg	:	error string
+
+    Private Sub RS_GetErrString(ByVal errorCode As Integer, ByRef errorMsg As String)
+
+        ' Converts the SDK's zero-terminated byte message into a String, one Char per byte. The
+        ' buffer has 1025 entries because a VB array bound is inclusive, and the loop covers all
+        ' of them. It stops at the first zero byte.
+        Dim i As Integer
+        Dim ResultValue As Integer
+        errorMsg = ""
+        Dim array(1024) As Byte
+
+        ResultValue = RS_SDK.RS_GetErrStringChar(errorCode, array)
+
+        For i = 0 To 1024
+            errorMsg = errorMsg + Convert.ToChar(array(i))
+            If array(i) = 0 Then Exit For
+        Next
+
+    End Sub
+
+    '// RS_GetCaptureStatusString
+    '// Get Capture Status string from statusCode
+    '// Input :
+    '//		statusCode : status code
+    '// Output : 
+    '//		statusMsg	:	status string
+
+
+    Private Sub RS_GetCaptureStatusString(ByVal statusCode As Integer, ByRef statusMsg As String)
+
+        ' Same conversion as RS_GetErrString, but for capture status codes; these feed the
+        ' guidance label during advanced preview.
+        Dim i As Integer
+        Dim ResultValue As Integer
+        statusMsg = ""
+        Dim array(1024) As Byte
+
+        ResultValue = RS_SDK.RS_GetCaptureStatusStringChar(statusCode, array)
+
+        For i = 0 To 1024
+            statusMsg = statusMsg + Convert.ToChar(array(i))
+            If array(i) = 0 Then Exit For
+        Next
+
+    End Sub
+
+    '// Init SDK
+
+    Private Sub BtnInitSDK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnInitSDK.Click
+        Dim i As Integer
+        Dim ResultValue As Integer
+        Dim deviceCount As Integer
+        Dim filePath As String = ""
+        'add path for files you want to load on SDK init
+        ResultValue = RS_SDK.RS_InitSDK(filePath, 0, deviceCount)
+
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+
+        Me.TxtBoxMSG.Text = "SDK is initialized successfully"
+        ' One entry per detected device. The combo index is passed straight to RS_InitDevice as
+        ' the device index. With zero devices the combo stays disabled.
+        For i = 0 To (deviceCount - 1)
+            Me.CBDeviceIndex.Items.Add("Device " + CStr(i))
+        Next i
+
+        If deviceCount > 0 Then
+            Me.CBDeviceIndex.SelectedIndex = 0
+            Me.CBDeviceIndex.Enabled = True
+        Else
+            Me.CBDeviceIndex.Enabled = False
+        End If
+
+    End Sub
+
+    '// Init Device
+
+    Private Sub BtnInitDevice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnInitDevice.Click
+
+        Dim ResultValue As Integer
+        Dim DeviceIndex As Integer
+        Dim i As Integer
+        DeviceIndex = CBDeviceIndex.SelectedIndex
+        ResultValue = RS_SDK.RS_InitDevice(DeviceIndex, m_DeviceHandle)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+
+        ' Reads device info in up to three attempts and pauses after each failure. If the third
+        ' attempt fails, its error code is the one reported below.
+        For i = 0 To 2
+            ResultValue = RS_SDK.RS_GetDeviceInfo(m_DeviceHandle, m_DeviceInfo)
+
+            If ResultValue = 0 Then
+                Exit For
+            End If
+
+            RS_SDK.Sleep(100)
+        Next
+
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+
+        ' Encoding.ASCII.GetString decodes the whole fixed-size array, so any trailing zero bytes
+        ' become NUL characters in the text.
+        Me.TxtboxPName.Text = System.Text.Encoding.ASCII.GetString(m_DeviceInfo.productName)
+
+        Me.TxtBoxSerialNo.Text = System.Text.Encoding.ASCII.GetString(m_DeviceInfo.deviceID)
+        Me.TxtBoxFWVersion.Text = System.Text.Encoding.ASCII.GetString(m_DeviceInfo.firmwareVersion)
+        Me.TxtBoxHWVersion.Text = System.Text.Encoding.ASCII.GetString(m_DeviceInfo.hardwareVersion)
+
+        ResultValue = RS_SDK.RS_GetSDKInfo(m_SDKInfo)
+
+        If ResultValue = 0 Then
+            Me.TxtBoxSDKVersion.Text = System.Text.Encoding.ASCII.GetString(m_SDKInfo.version)
+            TxtBoxSDKBuildData.Text = System.Text.Encoding.ASCII.GetString(m_SDKInfo.buildDate)
+        End If
+
+        ' Copies the same values into the boxes on the capture tab.
+        TxtBoxProductName.Text = TxtboxPName.Text
+        TxtBoxSerialNum.Text = TxtBoxSerialNo.Text
+        TxtBoxFirmwareVer.Text = TxtBoxFWVersion.Text
+        TxtBoxMSG.Text = "Select the capture mode"
+
+        ' cant be pressing these while its trying to capture or init again..
+        Me.CBDeviceIndex.Enabled = False
+        ' Once a device is open, only Exit Device may change it. The roll and capture options are
+        ' then read back so the controls show the device's current settings.
+        Me.BtnExitDevice.Enabled = True
+        BtnInitDevice.Enabled = False
+        GetRollFingerOption()
+        GetCaptureOptions()
+    End Sub
+
+    '// Exit Device
+
+    Private Sub BtnExitDevice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExitDevice.Click
+
+        Dim ResultValue As Long
+
+        ' The preview is stopped before the handle is released. If RS_ExitDevice fails, the
+        ' buttons keep their state so the user can retry.
+        If m_PreviewStopped = False Then
+            ResultValue = RS_SDK.RS_StopViewWindow(m_DeviceHandle)
+            If ResultValue <> 0 Then
+                Dim ErrorString As String = ""
+                RS_GetErrString(ResultValue, ErrorString)
+                TxtBoxMSG.Text = ErrorString
+            End If
+        End If
+
+        ResultValue = RS_SDK.RS_ExitDevice(m_DeviceHandle)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+
+        CBDeviceIndex.Enabled = True
+        BtnExitDevice.Enabled = False
+        BtnInitDevice.Enabled = True
+
+        ' Index 0 maps to mode 0, and the handler returns before any device call, so this only
+        ' resets the selection.
+        Me.CBCaptureMode.SelectedIndex = 0  'changing device possible in diff modes although capture not and command will fail
+        m_PreviewStopped = True
+
+        TxtBoxMSG.Text = "The device is released. You have to init the device again to reuse it"
+    End Sub
+
+    '// Choose Capture Mode
+
+    Private Sub CBCaptureMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBCaptureMode.SelectedIndexChanged
+        Dim i As Integer
+        Dim ResultValue As Integer
+        Dim ErrorString As String
+        ' Maps combo index to SDK capture mode. Indexes 0 to 7 map to themselves, 8 and 9 map to
+        ' 18 and 19, 10 to 13 map to 64 to 67, and 14 maps to 255, the custom-area mode. The combo
+        ' item order must match this table.
+        Dim CaptureModes(14) As Integer
+        Dim comboBoxIndex As Integer
+        CaptureModes(0) = 0
+        CaptureModes(1) = 1
+        CaptureModes(2) = 2
+        CaptureModes(3) = 3
+        CaptureModes(4) = 4
+        CaptureModes(5) = 5
+        CaptureModes(6) = 6
+        CaptureModes(7) = 7
+        CaptureModes(8) = 18
+        CaptureModes(9) = 19
+        CaptureModes(10) = 64
+        CaptureModes(11) = 65
+        CaptureModes(12) = 66
+        CaptureModes(13) = 67
+        CaptureModes(14) = 255 '' custom mode
+        ' If nothing matches, for example when SelectedIndex is -1, m_captureMode keeps its
+        ' previous value.
+        For comboBoxIndex = 0 To 16
+            If comboBoxIndex = CBCaptureMode.SelectedIndex Then
+                m_captureMode = CaptureModes(comboBoxIndex)
+                Exit For
+            End If
+        Next
+        ' Mode 0 returns here without touching the device. This is what makes the call from
+        ' Form1_Load and BtnExitDevice_Click possible without a valid handle.
+        If m_captureMode = 0 Then Exit Sub
+        If m_captureMode = 255 Then
+            Me.Update()
+            ' All four custom-area values are required. CInt throws on non-numeric text, so each
+            ' box must hold a whole number.
+            If customCaptX.Text = "" Or customCaptY.Text = "" Or customCaptW.Text = "" Or customCaptH.Text = "" Then
+                MessageBox.Show("Please set all the text boxes filled")
+                m_bCaptureModeSelected = False
+                Exit Sub
+            End If
+            m_nCustomCaptX = CInt(customCaptX.Text)
+            m_nCustomCaptY = CInt(customCaptY.Text)
+            m_nCustomCaptW = CInt(customCaptW.Text)
+            m_nCustomCaptH = CInt(customCaptH.Text)
+            ResultValue = RS_SDK.RS_SetManualCaptureMode(m_DeviceHandle, m_nCustomCaptX, m_nCustomCaptY, m_nCustomCaptW, m_nCustomCaptH, 0, True)
+        Else
+            ' Only these modes set m_slapType and m_fingerCount. Any other mode leaves the values
+            ' from the previous selection.
+            Select Case m_captureMode
+                Case 2
+                    m_slapType = 6
+                    m_fingerCount = 1
+                Case 18
+                    m_slapType = 6
+                    m_fingerCount = 1
+                Case 3
+                Case 19
+                    m_slapType = 4
+                    m_fingerCount = 2
+                Case 4
+                    m_slapType = 1
+                    m_fingerCount = 4
+                Case 5
+                    m_slapType = 2
+                    m_fingerCount = 4
+            End Select
+            ' With no direction selected, the last chosen direction is reused.
+            If selCaptureDir.SelectedIndex <> -1 Then
+                m_captureDir = selCaptureDir.SelectedIndex
+            End If
+            ResultValue = RS_SDK.RS_SetCaptureModeWithDir(m_DeviceHandle, m_captureMode, m_captureDir, 0, True)
+        End If
+        ' If the mode could not be set, every capture button is disabled so capture cannot start
+        ' in a stale mode.
+        If ResultValue <> 0 Then
+            'Device may be pulled off
+
+            ErrorString = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+
+            Me.BtnCapture.Enabled = False
+            Me.BtnStopCapture.Enabled = False
+            Me.BtnManualCapture.Enabled = False
+            Me.btnTakeAuto.Enabled = False
+            m_bCaptureModeSelected = False
+            Exit Sub
+        End If
+
+        m_ImageWidth = m_ImageHeight = 0
+        Me.TxtBoxImageInfo.Text = ""
+
+        If Me.CBCaptureMode.SelectedIndex = 0 Then
+
+            'Disable capture
+            BtnCapture.Enabled = False
+            BtnStopCapture.Enabled = False
+            BtnManualCapture.Enabled = False
+            btnTakeAuto.Enabled = False
+            m_bCaptureModeSelected = False
+
+            Me.TxtBoxMSG.Text = "Capture is disabled"
+            Exit Sub
+        End If
+
+        ' Index 4 is mode 4 and index 5 is mode 5; their check states are mirror images. The loops
+        ' assume each list has at least four items.
+        If Me.CBCaptureMode.SelectedIndex = 4 Then
+            For i = 0 To 3
+                Me.leftFingers.SetItemCheckState(i, CheckState.Unchecked)
+                Me.rightFingers.SetItemCheckState(i, CheckState.Indeterminate)
+            Next i
+        ElseIf Me.CBCaptureMode.SelectedIndex = 5 Then
+            For i = 0 To 3
+
+                Me.rightFingers.SetItemCheckState(i, CheckState.Unchecked)
+                Me.leftFingers.SetItemCheckState(i, CheckState.Indeterminate)
+            Next i
+        End If
+
+        'Set capture mode successfully, now try to get image size
+        ResultValue = RS_SDK.RS_GetImageSize(m_DeviceHandle, m_ImageWidth, m_ImageHeight)
+
+        If ResultValue = 0 Then
+            Me.TxtBoxImageInfo.Text = CStr(m_ImageWidth) + " x " + CStr(m_ImageHeight)
+        End If
+
+        'Enable capture
+        m_bCaptureModeSelected = True
+        BtnCapture.Enabled = True
+        BtnStopCapture.Enabled = False
+        BtnManualCapture.Enabled = False
+        btnTakeAuto.Enabled = True
+
+        Me.TxtBoxMSG.Text = "Press Start or Take Auto and place fingers on the scanner"
+    End Sub
+
+    '// Capture Callback
+    '// You should define your own callback based on your language. 
+    '// For the C/C++/VB examples, you should define your callback like this:
+    '// Void BtnCaptureCallback(int nDeviceHandle, int nErrorCode, const unsigned char *pbyImgData, int nWidth, int nHeight);
+
+    Private Sub RawCaptureCallbackInt(ByVal nDeviceHandle As Integer, ByVal nErrorCode As Integer, ByVal pbyImgData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer)
+        Dim ResultValue As Integer
+        Dim FVSegments(3) As IntPtr
+
+        Dim xCoordinate(3) As Integer
+        Dim yCoordinate(3) As Integer
+
+        Dim nSegmentHandle As Integer
+
+        ' Code 134 is handled as a success, the same as 0, matching the manual-trigger path.
+        If nErrorCode <> 0 And nErrorCode <> 134 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(nErrorCode, ErrorString)
+            If ResultValue = 0 Then
+
+
+                Me.TxtBoxMSG.Text = ErrorString
+                Exit Sub
+            End If
+        Else
+            ' different for preview callback
+            Me.TxtBoxMSG.Text = "An image is captured successfully"
+            ' Runs for every successful capture before the callback-mode dispatch. Dispatch: 1
+            ' saves, 2 views, 3 segments, 4 segments then saves, and 5 runs the sequence check.
+            SaveSeqCheckTargetProcess(pbyImgData, nWidth, nHeight)
+            If Me.CBCaptureCallback.SelectedIndex = 1 Then
+                SaveImage(pbyImgData)
+            ElseIf Me.CBCaptureCallback.SelectedIndex = 2 Then
+                ViewImage(pbyImgData)
+            ElseIf Me.CBCaptureCallback.SelectedIndex = 3 Or Me.CBCaptureCallback.SelectedIndex = 4 Then
+                ' nSegmentHandle and the segment and coordinate arrays are filled by segmentation
+                ' and reused by the save step when index 4 is selected.
+                SegmentationImage(pbyImgData, nWidth, nHeight, m_DeviceHandle, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                If Me.CBCaptureCallback.SelectedIndex = 4 Then
+                    SegmentationSaveImage(pbyImgData, nWidth, nHeight, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                End If
+            ElseIf Me.CBCaptureCallback.SelectedIndex = 5 Then
+                SequenceCheckProcess(pbyImgData, nWidth, nHeight)
+            End If
+            ' Capture ends after one image, so the controls return to the idle state.
+            Me.BtnCapture.Enabled = True
+            Me.btnTakeAuto.Enabled = True
+            BtnStopCapture.Enabled = False
+            BtnManualCapture.Enabled = False
+        End If
+    End Sub
+
+    '// Preview Callback
+    '// You should define your own callback based on your language. 
+
+    Private Sub PreviewCallbackInt(ByVal nDeviceHandle As Integer, ByVal nErrorCode As Integer, ByVal pbyImgData As Byte(), ByVal nWidth As Integer, ByVal nHeight As Integer)
+        Dim localwidth As Integer
+
+        localwidth = nWidth
+        Dim localheight As Integer
+        localheight = nHeight
+
+        'DIB has a restriction that the rows of image data must align on 4 bytes
+        If localwidth Mod 4 <> 0 Then
+            localwidth = localwidth - (localwidth Mod 4)
+        End If
+
+        Dim imagedata(localwidth * localheight - 1) As Byte
+        For i As Integer = 0 To localheight - 1
+            For j As Integer = 0 To localwidth - 1
+                ' The source is read using the original nWidth as the row stride, and the target
+                ' uses the rounded width.
+                imagedata(i * localwidth + j) = pbyImgData(i * nWidth + j)
+            Next j
+        Next i
+
+        Dim bitmap1 As Bitmap = New Bitmap(localwidth, localheight, PixelFormat.Format8bppIndexed)
+        'update palette to grayscale pallette
+        Dim bmData As BitmapData = bitmap1.LockBits(New Rectangle(0, 0, localwidth, localheight), ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
+
+        Copy(imagedata, 0, bmData.Scan0, imagedata.Length)
+        bitmap1.UnlockBits(bmData)
+
+        ' A new 8bppIndexed bitmap does not have a grayscale palette. Bitmap.Palette returns a
+        ' copy, so the edited palette must be assigned back to take effect.
+        Dim colorPallete As System.Drawing.Imaging.ColorPalette = bitmap1.Palette
+        For grayIndex As Integer = 0 To 255
+            colorPallete.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
+        Next grayIndex
+        bitmap1.Palette = colorPallete
+        Me.PBViewWindow.Image = bitmap1
+    End Sub
+
+    Private Sub AdvPreviewCallbackInt(ByVal nDeviceHandle As Integer, ByVal nErrorCode As Integer, ByVal pbyImgData As Byte(), ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal nQuality As Integer, ByVal nStatus As Integer)
+        Dim ErrorString As String = ""
+
+        Dim localwidth As Integer
+        localwidth = nWidth
+        Dim localheight As Integer
+        localheight = nHeight
+
+        'DIB has a restriction that the rows of image data must align on 4 bytes
+        If localwidth Mod 4 <> 0 Then
+            localwidth = localwidth - (localwidth Mod 4)
+        End If
+
+        Dim imagedata(localwidth * localheight - 1) As Byte
+        For i As Integer = 0 To localheight - 1
+            For j As Integer = 0 To localwidth - 1
+                imagedata(i * localwidth + j) = pbyImgData(i * nWidth + j)
+            Next j
+        Next i
+
+        Dim bitmap1 As Bitmap = New Bitmap(localwidth, localheight, PixelFormat.Format8bppIndexed)
+        'update palette to grayscale pallette
+        Dim bmData As BitmapData = bitmap1.LockBits(New Rectangle(0, 0, localwidth, localheight), ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
+        Copy(imagedata, 0, bmData.Scan0, imagedata.Length)
+        bitmap1.UnlockBits(bmData)
+
+        Dim colorPallete As System.Drawing.Imaging.ColorPalette = bitmap1.Palette
+        For grayIndex As Integer = 0 To 255
+            colorPallete.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
+        Next grayIndex
+        bitmap1.Palette = colorPallete
+        Me.PBViewWindow.Image = bitmap1
+
+        ' nStatus is turned into guidance text for the user each frame.
+        RS_GetCaptureStatusString(nStatus, ErrorString)
+        Me.captureGuideMsg.Text = ErrorString
+    End Sub
+
+    '// You better define your own callback instead of using raw pointer to call another function
+    Private Sub RawCaptureCallback(ByVal nDeviceHandle As Integer, ByVal nErrorCode As Integer, ByVal pbyImgData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer)
+        ' Marshals to the UI thread. Control.Invoke waits for RawCaptureCallbackInt to return, so
+        ' pbyImgData is used only while this callback is still running.
+        Dim localCallBack As New RSRawCaptureCallbackInt(AddressOf RawCaptureCallbackInt)
+        Me.Invoke(localCallBack, nDeviceHandle, nErrorCode, pbyImgData, nWidth, nHeight)
+    End Sub
+
+    Private Sub PreviewDataCallback(ByVal nDeviceHandle As Integer, ByVal nErrorCode As Integer, ByVal pbyImgData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer)
+        ' When m_bDirectDraw is set, preview frames are ignored here.
+        If m_bDirectDraw Then
+            Return
+        End If
+        ' The array gets nWidth*nHeight+1 entries because the VB bound is inclusive; only the
+        ' first nWidth*nHeight bytes are copied.
+        Dim previewData(nWidth * nHeight) As Byte
+        Dim localwidth As Integer
+        localwidth = nWidth
+        Dim localheight As Integer
+        localheight = nHeight
+
+        ' The native buffer is copied into managed memory on the calling thread, so the UI-thread
+        ' handler never reads the native pointer.
+        Copy(pbyImgData, previewData, 0, nWidth * nHeight)
+
+        PBViewWindow.Image = Nothing
+        PBViewWindow.BackColor = Color.Empty
+        PBViewWindow.Invalidate()
+
+        Dim localPreviewCallBack As New RSRawPreviewCallback(AddressOf PreviewCallbackInt)
+        ' Invoke blocks this thread until the bitmap has been built on the UI thread.
+        Me.Invoke(localPreviewCallBack, nDeviceHandle, nErrorCode, previewData, localwidth, localheight)
+
+    End Sub
+
+    Private Sub advPreviewDataCallback(ByVal nDeviceHandle As Integer, ByVal nErrorCode As Integer, ByVal pbyImgData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal nQuality As Integer, ByVal nStatus As Integer)
+        If m_bDirectDraw Then
+            Return
+        End If
+        Dim previewData(nWidth * nHeight) As Byte
+        Dim localwidth As Integer
+        localwidth = nWidth
+        Dim localheight As Integer
+        localheight = nHeight
+
+        ' Same copy-then-marshal pattern as PreviewDataCallback; quality and status travel with
+        ' the frame.
+        Copy(pbyImgData, previewData, 0, nWidth * nHeight)
+
+        Dim localAdvPreviewCallBack As New RSRawAdvPreviewCallback(AddressOf AdvPreviewCallbackInt)
+        Me.Invoke(localAdvPreviewCallBack, nDeviceHandle, nErrorCode, previewData, localwidth, localheight, nQuality, nStatus)
+
+    End Sub
+
+    '// Start Capture
+
+    Private Sub BtnCapture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCapture.Click
+        Dim ResultValue As Integer
+        Dim szMessage As String
+        Dim modeResponse As System.Windows.Forms.DialogResult
+        ' Re-applies the selected mode first, so edits to the custom-area boxes take effect on
+        ' each start.
+        CBCaptureMode_SelectedIndexChanged(Nothing, Nothing)
+        If Not m_bCaptureModeSelected Then
+            TxtBoxMSG.Text = "Capture mode isn't selected successfully"
+            Exit Sub
+        End If
+        If m_captureMode = 255 Then
+            szMessage = "Do you want to capture in custom size(" & m_nCustomCaptW & "x" & m_nCustomCaptH & ")"
+            ' DefaultDesktopOnly shows the box on the active desktop rather than as a child of
+            ' this form.
+            modeResponse = MessageBox.Show(szMessage, "", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
+            If modeResponse = DialogResult.No Then Exit Sub
+        ElseIf m_captureMode = 1 Then
+            TxtBoxMSG.Text = "Roll a finger on the sensor"
+        Else
+            TxtBoxMSG.Text = "Place fingers on the sensor"
+        End If
+        ' The data callback is registered only for auto capture. In manual mode the image is
+        ' fetched by RS_TakeCurrentImageData instead.
+        If Me.CBAutoCapture.Checked Then RS_SDK.RS_RegisterCaptureDataCallback(m_DeviceHandle, captureCallback)
+
+        ResultValue = RS_SDK.RS_StartCapture(m_DeviceHandle, Me.CBAutoCapture.Checked, 0)
+        If ResultValue <> 0 Then
+            'Start capture failed
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        Else
+            Me.BtnCapture.Enabled = False
+            Me.BtnStopCapture.Enabled = True
+            Me.btnTakeAuto.Enabled = False
+            ' In auto mode the device takes the image itself, so the manual trigger stays
+            ' disabled.
+            If Me.CBAutoCapture.Checked Then
+                Me.BtnManualCapture.Enabled = False
+            Else
+                Me.BtnManualCapture.Enabled = True
+            End If
+        End If
+    End Sub
+
+    '// Stop Capture
+
+    Private Sub BtnStopCapture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStopCapture.Click
+        Dim ResultValue As Integer
+        ResultValue = RS_SDK.RS_AbortCapture(m_DeviceHandle)
+        If ResultValue <> 0 Then
+            'Abort failed
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+
+        ' The buttons return to idle even if the abort reported an error.
+        BtnCapture.Enabled = True
+        btnTakeAuto.Enabled = True
+        BtnStopCapture.Enabled = False
+        BtnManualCapture.Enabled = False
+    End Sub
+
+    '// Manual Trigger
+
+    Private Sub BtnManualCapture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnManualCapture.Click
+        Dim ResultValue As Integer
+        Dim pImageData As IntPtr
+        Dim FVSegments(3) As IntPtr
+        Dim nHeight As Integer
+        Dim nWidth As Integer
+
+        Dim xCoordinate(3) As Integer
+        Dim yCoordinate(3) As Integer
+        Dim nSegmentHandle As Integer
+
+        ' The 5000 is the wait passed to the SDK. On success pImageData is SDK-allocated and is
+        ' released below.
+        ResultValue = RS_SDK.RS_TakeCurrentImageData(Me.m_DeviceHandle, 5000, pImageData, nWidth, nHeight)
+
+        ' 134 is treated as a success, as in RawCaptureCallbackInt.
+        If ResultValue = 0 Or ResultValue = 134 Then
+            'Capture is successful
+
+            Me.TxtBoxMSG.Text = "An image is captured successfully"
+            SaveSeqCheckTargetProcess(pImageData, nWidth, nHeight)
+            If Me.CBCaptureCallback.SelectedIndex = 1 Then
+                SaveImage(pImageData)
+            ElseIf Me.CBCaptureCallback.SelectedIndex = 2 Then
+                ViewImage(pImageData)
+            ElseIf Me.CBCaptureCallback.SelectedIndex = 3 Or Me.CBCaptureCallback.SelectedIndex = 4 Then
+                SegmentationImage(pImageData, nWidth, nHeight, m_DeviceHandle, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                If Me.CBCaptureCallback.SelectedIndex = 4 Then
+                    SegmentationSaveImage(pImageData, nWidth, nHeight, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                End If
+            ElseIf Me.CBCaptureCallback.SelectedIndex = 5 Then
+                SequenceCheckProcess(pImageData, nWidth, nHeight)
+            End If
+            ' The image is freed only after every processing step has used the pointer. The error
+            ' path does not free anything.
+            RS_SDK.RS_FreeImageData(pImageData)
+        Else
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+
+        Me.BtnCapture.Enabled = True
+        Me.BtnStopCapture.Enabled = False
+        Me.BtnManualCapture.Enabled = False
+        btnTakeAuto.Enabled = True
+    End Sub
+    ''' <summary>
+    ''' Reads roll options into the controls. The profile comes from the SDK as 1-based, so profile
+    ''' 1 becomes index 0. Direction is used directly as an index.
+    ''' </summary>
+    Private Function GetRollFingerOption() As Integer
+        Dim ResultValue As Integer
+        Dim direction As Integer
+        Dim timeout As Integer
+        Dim profile As Integer
+
+        ResultValue = RS_SDK.RS_GetRollFingerOption(m_DeviceHandle, direction, timeout, profile)
+        If ResultValue = 0 Then
+            CBRollCaptureOptionsProfile.SelectedIndex = profile - 1
+            Me.CBRollCaptureOptionsDirection.SelectedIndex = direction
+            TxtBoxRollTimeout.Text = timeout
+        Else
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+        Return ResultValue
+    End Function
+
+    Private Sub btnRollCaptureOptionsRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRollCaptureOptionsRead.Click
+        Dim ResultValue As Integer
+
+        ResultValue = GetRollFingerOption()
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+
+    End Sub
+    Private Function SetRollFingerOption() As Integer
+        Dim direction As Integer
+        Dim timeout As Integer
+        Dim profile As Integer
+
+        Dim ResultValue As Integer
+
+
+        direction = CBRollCaptureOptionsDirection.SelectedIndex
+        ' Reverse of GetRollFingerOption: index 0 is sent as profile 1.
+        profile = CBRollCaptureOptionsProfile.SelectedIndex + 1 '' SDK starts at 1 instead of 0
+        ' CInt throws if the timeout box does not hold a number.
+        timeout = CInt(TxtBoxRollTimeout.Text)
+
+        ResultValue = RS_SDK.RS_SetRollFingerOption(m_DeviceHandle, direction, timeout, profile)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+        Return ResultValue
+    End Function
+
+
+    Private Sub btnRollCaptureOptionsWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRollCaptureOptionsWrite.Click
+        Dim ResultValue As Integer
+
+        ResultValue = SetRollFingerOption()
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+    End Sub
+    ''' <summary>
+    ''' Reads stop at the first failing call, so the controls already filled keep the new values and
+    ''' the rest keep the old ones.
+    ''' </summary>
+    Private Function GetCaptureOptions() As Integer
+        Dim autoCal As Boolean
+        Dim postNoise As Boolean
+        Dim postContrast As Boolean
+        Dim postReductionLevel As Integer
+
+        Dim captureMode As Integer
+        Dim autoCaptureOption As Integer
+        Dim ResultValue As Integer
+
+        ResultValue = RS_SDK.RS_GetCaptureMode(m_DeviceHandle, captureMode, autoCaptureOption)
+
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Return ResultValue
+        End If
+
+        CBAutoCaptureOption.SelectedIndex = autoCaptureOption
+
+
+        'check ret value and report in the txtBoxMsg
+
+        ResultValue = RS_SDK.RS_GetAutomaticCalibrate(m_DeviceHandle, autoCal)
+
+
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Return ResultValue
+        End If
+        CKBAutoCalibration.Checked = autoCal
+
+        ' autoCal is reused here to carry the contrast-enhancement flag.
+        ResultValue = RS_SDK.RS_GetAdvancedContrastEnhancement(m_DeviceHandle, autoCal)
+
+        'check ret value and report in the txtBoxMsg
+
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Return ResultValue
+        End If
+
+        CKBAdContrastEnhance.Checked = autoCal
+
+        ResultValue = RS_SDK.RS_GetPostProcessingEx(m_DeviceHandle, postContrast, postNoise, postReductionLevel)
+
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Return ResultValue
+        End If
+
+        CKBPostContrast.Checked = postContrast
+        CKBPostNoise.Checked = postNoise
+        TxtBoxReductionLevel.Text = postReductionLevel
+
+        Return ResultValue
+    End Function
+
+    Private Sub btnReadCaptureOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadCaptureOptions.Click
+        Dim ResultValue As Integer
+
+        ResultValue = GetCaptureOptions()
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+
+    End Sub
+
+    '// SetCaptureOptions
+    '// To set capture Options, please follow the following sequence exactly
+    '// 1. RS_SetCaptureMode
+    '// 2. RS_SetAutomaticCalibrate
+    '// 3. RS_SetAdvancedContrastEnhancement
+    '// 4. RS_SetPostProcessingEx
+
+    Private Function SetCaptureOptions() As Integer
+
+        Dim autoCal As Boolean
+        Dim postNoise As Boolean
+        Dim postContrast As Boolean
+        Dim postReductionLevel As Integer
+
+        Dim captureMode As Integer
+        Dim autoCaptureOption As Integer
+
+        Dim ResultValue As Integer
+
+        ' The current capture mode is read back so that only the auto-capture option changes. The
+        ' mode itself is written back as it was.
+        ResultValue = RS_SDK.RS_GetCaptureMode(m_DeviceHandle, captureMode, autoCaptureOption)
+
+        'Report error in the txtBoxMsg
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Return ResultValue
+        End If
+
+        autoCaptureOption = CBAutoCaptureOption.SelectedIndex
+
+        ResultValue = RS_SDK.RS_SetCaptureMode(m_DeviceHandle, captureMode, autoCaptureOption, True)
+
+
+        ' The steps follow the order listed above the function; each one returns on error before
+        ' the next runs.
+        autoCal = CKBAutoCalibration.Checked
+        ResultValue = RS_SDK.RS_SetAutomaticCalibrate(m_DeviceHandle, autoCal)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Return ResultValue
+        End If
+
+        autoCal = CKBAdContrastEnhance.Checked
+        ResultValue = RS_SDK.RS_SetAdvancedContrastEnhancement(m_DeviceHandle, autoCal)
+
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Return ResultValue
+        End If
+
+
+        postContrast = CKBPostContrast.Checked
+        postNoise = CKBPostNoise.Checked
+        ' CInt throws if the reduction-level box does not hold a number.
+        postReductionLevel = CInt(TxtBoxReductionLevel.Text)
+        ResultValue = RS_SDK.RS_SetPostProcessingEx(m_DeviceHandle, postContrast, postNoise, postReductionLevel)
+
+        ' A post-processing error is not shown here; btnWriteCaptureOptions_Click reports it.
+        If ResultValue <> 0 Then
+            Return ResultValue
+        End If
+        Return ResultValue
+    End Function
+
+    Private Sub btnWriteCaptureOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWriteCaptureOptions.Click
+        Dim ResultValue As Integer
+        ResultValue = SetCaptureOptions()
+
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+    End Sub
+
+    Private Sub KeyCallbackInt(ByVal KeyCode As UInt32)
+        ' Runs on the UI thread through KeyCallback. Index 1 shows the key code. Index 2 beeps,
+        ' with pattern 1 for key 32 and pattern 2 for any other key. Index 0 does nothing.
+        If Me.CBKeyCallBack.SelectedIndex = 1 Then
+            ' JUST KEY Press
+            Me.TextBoxKeyCallBack.Text = "Keycode read : " + CStr(KeyCode)
+
+        ElseIf Me.CBKeyCallBack.SelectedIndex = 2 Then
+            If KeyCode = 32 Then ' Yellow button
+                RS_SDK.RS_Beep(m_DeviceHandle, 1)
+            Else
+                RS_SDK.RS_Beep(m_DeviceHandle, 2)
+            End If
+        End If
+    End Sub
+
+    Private Sub KeyCallback(ByVal nDeviceHandle As Integer, ByVal KeyCode As UInt32)
+        ' Keypad events arrive from the SDK; Invoke runs the handler on the UI thread and waits
+        ' for it.
+        Dim localKeyCallback As New RSKeypadCallbackInt(AddressOf KeyCallbackInt)
+        Me.Invoke(localKeyCallback, KeyCode)
+    End Sub
+
+    Private Sub btnKeyActivate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKeyActivate.Click
+        Dim keyActivateCallback As New RS_SDK.RSKeypadCallback(AddressOf KeyCallback)
+        Dim keypadMask As UInt32
+        Dim keyActivateIdx As Integer = Me.CBKey.SelectedIndex
+        ' Maps combo index to a key bitmask. Index 4's mask 5 is the masks of indexes 5 and 3
+        ' combined (1 or 4). Mask 255 sets all eight low bits, and 0 activates no key. With no
+        ' selection the mask stays 0.
+        Select Case keyActivateIdx
+            Case 0
+                keypadMask = 0
+                Exit Select
+            Case 1
+                keypadMask = 32
+                Exit Select
+            Case 2
+                keypadMask = 64
+                Exit Select
+            Case 3
+                keypadMask = 4
+                Exit Select
+            Case 4
+                keypadMask = 5
+                Exit Select
+            Case 5
+                keypadMask = 1
+                Exit Select
+            Case 6
+                keypadMask = 2
+                Exit Select
+            Case 7
+                keypadMask = 128
+                Exit Select
+            Case 8
+                keypadMask = 255
+                Exit Select
+        End Select
+        ' Active keys are set before the callback is registered. If this fails, no callback is
+        ' registered.
+        Dim resVal As Integer = RS_SDK.RS_SetActiveKey(m_DeviceHandle, keypadMask)
+        If resVal <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(resVal, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Return
+        End If
+
+        resVal = RS_SDK.RS_RegisterKeypadCallback(m_DeviceHandle, keyActivateCallback)
+        If resVal <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(resVal, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Return
+        End If
+        Me.TxtBoxMSG.Text = "Keys are activated successfully"
+    End Sub
+
+End Class
