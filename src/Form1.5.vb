@@ -324,8 +324,7 @@ Partial Public Class Form1
                 Case 18
                     m_slapType = 6
                     m_fingerCount = 1
-                Case 3
-                Case 19
+                Case 3, 19
                     m_slapType = 4
                     m_fingerCount = 2
                 Case 4
@@ -1016,6 +1015,373 @@ Partial Public Class Form1
             Return
         End If
         Me.TxtBoxMSG.Text = "Keys are activated successfully"
+    End Sub
+
+    '// Image of the SDK as a bitmap
+
+    ''' <summary>
+    ''' Builds an 8-bit grey bitmap from SDK image data. Bitmap rows are padded to 4 bytes, so the
+    ''' data is copied row by row at the bitmap's stride.
+    ''' </summary>
+    Private Function GrayBitmap(ByVal pImageData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer) As Bitmap
+        Dim imagedata(nWidth * nHeight - 1) As Byte
+        Copy(pImageData, imagedata, 0, imagedata.Length)
+
+        Dim bitmap1 As Bitmap = New Bitmap(nWidth, nHeight, PixelFormat.Format8bppIndexed)
+        Dim bmData As BitmapData = bitmap1.LockBits(New Rectangle(0, 0, nWidth, nHeight), ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
+        For i As Integer = 0 To nHeight - 1
+            Copy(imagedata, i * nWidth, IntPtr.Add(bmData.Scan0, i * bmData.Stride), nWidth)
+        Next i
+        bitmap1.UnlockBits(bmData)
+
+        Dim colorPallete As System.Drawing.Imaging.ColorPalette = bitmap1.Palette
+        For grayIndex As Integer = 0 To 255
+            colorPallete.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
+        Next grayIndex
+        bitmap1.Palette = colorPallete
+        Return bitmap1
+    End Function
+
+    '// Callback: Save
+
+    Private Sub SaveImage(ByVal pImageData As IntPtr)
+        fileDialog.Filter = "Bitmap files (*.bmp)|*.bmp"
+        If fileDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+
+        GrayBitmap(pImageData, m_ImageWidth, m_ImageHeight).Save(fileDialog.FileName, ImageFormat.Bmp)
+        Me.TxtBoxMSG.Text = "The image is saved to " + fileDialog.FileName
+    End Sub
+
+    '// Callback: Enlarge
+
+    Private Sub ViewImage(ByVal pImageData As IntPtr)
+        Me.PBViewWindow.Image = GrayBitmap(pImageData, m_ImageWidth, m_ImageHeight)
+    End Sub
+
+    '// Callback: Segment
+    '// Fills nSegmentHandle with the number of segments, FVSegments with their images (SDK-allocated)
+    '// and the coordinates with the centre of each finger in the slap image.
+
+    Private Sub SegmentationImage(ByVal pImageData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal nDeviceHandle As Integer, ByRef nSegmentHandle As Integer, ByVal FVSegments() As IntPtr, ByVal xCoordinate() As Integer, ByVal yCoordinate() As Integer)
+        Dim ResultValue As Integer
+        Dim i As Integer
+        Dim missingFingers As Integer = 0
+
+        ' Bits 0 to 3 mark the left little to index fingers missing, bits 4 to 7 the right ones. An
+        ' indeterminate box does not belong to the slap, so only a checked one counts.
+        For i = 0 To 3
+            If Me.leftFingers.GetItemCheckState(i) = CheckState.Checked Then missingFingers = missingFingers Or (1 << i)
+            If Me.rightFingers.GetItemCheckState(i) = CheckState.Checked Then missingFingers = missingFingers Or (1 << (i + 4))
+        Next i
+
+        ' A size of 0 asks for the SDK's default size, which it writes back for the save step.
+        m_nCustomSegWidth = 0
+        m_nCustomSegHeight = 0
+        If Me.setSegmentSize.Checked Then
+            m_nCustomSegWidth = CInt(segWidth.Text)
+            m_nCustomSegHeight = CInt(segHeight.Text)
+        End If
+
+        nSegmentHandle = 0
+        ResultValue = RS_SDK.RS_SegmentImage(nDeviceHandle, pImageData, nWidth, nHeight, m_slapType, missingFingers, m_nCustomSegWidth, m_nCustomSegHeight, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+
+        Dim szMessage As String = CStr(nSegmentHandle) + " finger(s) found at"
+        For i = 0 To nSegmentHandle - 1
+            szMessage = szMessage + " (" + CStr(xCoordinate(i)) + ", " + CStr(yCoordinate(i)) + ")"
+        Next i
+        Me.TxtBoxMSG.Text = szMessage
+
+        ' Only Segment & Save uses the segment images after this; it frees them itself.
+        If Me.CBCaptureCallback.SelectedIndex = RS_SEGMENT Then
+            For i = 0 To nSegmentHandle - 1
+                RS_SDK.RS_FreeImageData(FVSegments(i))
+            Next i
+        End If
+    End Sub
+
+    '// Callback: Segment & Save
+    '// One file name is asked for; segment i is written as name_i.bmp.
+
+    Private Sub SegmentationSaveImage(ByVal pImageData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal nSegmentHandle As Integer, ByVal FVSegments() As IntPtr, ByVal xCoordinate() As Integer, ByVal yCoordinate() As Integer)
+        Dim i As Integer
+        If nSegmentHandle = 0 Then Exit Sub
+
+        fileDialog.Filter = "Bitmap files (*.bmp)|*.bmp"
+        If fileDialog.ShowDialog() = DialogResult.OK Then
+            Dim baseName As String = IO.Path.ChangeExtension(fileDialog.FileName, Nothing)
+            For i = 0 To nSegmentHandle - 1
+                GrayBitmap(FVSegments(i), m_nCustomSegWidth, m_nCustomSegHeight).Save(baseName + "_" + CStr(i + 1) + ".bmp", ImageFormat.Bmp)
+            Next i
+            Me.TxtBoxMSG.Text = CStr(nSegmentHandle) + " segment(s) are saved as " + baseName + "_N.bmp"
+        End If
+
+        For i = 0 To nSegmentHandle - 1
+            RS_SDK.RS_FreeImageData(FVSegments(i))
+        Next i
+    End Sub
+
+    '// Callback: Sequence Check
+    '// While Sequence Check is chosen, each single- or two-finger flat capture is stored as a target.
+
+    Private Sub SaveSeqCheckTargetProcess(ByVal pImageData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer)
+        If Me.CBCaptureCallback.SelectedIndex <> RS_SEQCHECK Then Exit Sub
+        Select Case m_captureMode
+            Case 2, 3, 18, 19
+            Case Else
+                Exit Sub
+        End Select
+        If m_numOfTargets > m_pSeqCheckTargetImages.GetUpperBound(0) Then
+            Me.TxtBoxMSG.Text = "No more targets can be stored"
+            Exit Sub
+        End If
+
+        Dim targetImage(nWidth * nHeight - 1) As Byte
+        Copy(pImageData, targetImage, 0, targetImage.Length)
+        m_pSeqCheckTargetImages(m_numOfTargets) = targetImage
+        m_nSeqCheckTargetWidths(m_numOfTargets) = nWidth
+        m_nSeqCheckTargetHeights(m_numOfTargets) = nHeight
+        m_nSeqCheckTargetSlapTypes(m_numOfTargets) = m_slapType
+        m_numOfTargets = m_numOfTargets + 1
+        m_numOfTargerFingers = m_numOfTargerFingers + m_fingerCount
+
+        Me.SeqCheckListBox.Items.Add("Target " + CStr(m_numOfTargets) + " (" + CStr(m_fingerCount) + " finger)", True)
+        Me.TxtBoxMSG.Text = "Target " + CStr(m_numOfTargets) + " is stored, " + CStr(m_numOfTargerFingers) + " target finger(s) in all"
+    End Sub
+
+    ''' <summary>
+    ''' Checks a four-finger slap against the checked targets. Other captures are the targets
+    ''' themselves and are not checked.
+    ''' </summary>
+    Private Sub SequenceCheckProcess(ByVal pImageData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer)
+        Dim ResultValue As Integer
+        If m_captureMode <> 4 And m_captureMode <> 5 Then Exit Sub
+
+        Dim targetImages As New List(Of Byte)
+        Dim targetWidths As New List(Of Integer)
+        Dim targetHeights As New List(Of Integer)
+        Dim targetSlapTypes As New List(Of Integer)
+        For i As Integer = 0 To m_numOfTargets - 1
+            If Me.SeqCheckListBox.GetItemChecked(i) Then
+                targetImages.AddRange(m_pSeqCheckTargetImages(i))
+                targetWidths.Add(m_nSeqCheckTargetWidths(i))
+                targetHeights.Add(m_nSeqCheckTargetHeights(i))
+                targetSlapTypes.Add(m_nSeqCheckTargetSlapTypes(i))
+            End If
+        Next i
+
+        ResultValue = RS_SDK.RS_SequenceCheck(m_DeviceHandle, pImageData, nWidth, nHeight, m_slapType, targetWidths.Count, targetImages.ToArray(), targetWidths.ToArray(), targetHeights.ToArray(), targetSlapTypes.ToArray())
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        Else
+            Me.TxtBoxMSG.Text = "The sequence matches the " + CStr(targetWidths.Count) + " checked target(s)"
+        End If
+    End Sub
+
+    Private Sub CBCaptureCallback_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBCaptureCallback.SelectedIndexChanged
+        ' Choosing Sequence Check starts a new check with no targets stored.
+        If Me.CBCaptureCallback.SelectedIndex <> RS_SEQCHECK Then Exit Sub
+        m_numOfTargets = 0
+        m_numOfTargerFingers = 0
+        Me.SeqCheckListBox.Items.Clear()
+    End Sub
+
+    '// Take Auto
+    '// The SDK call blocks until a finger is detected or the wait runs out, so it runs on
+    '// autoCaptureThread and the result is handled on the UI thread.
+
+    Private Sub btnTakeAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTakeAuto.Click
+        CBCaptureMode_SelectedIndexChanged(Nothing, Nothing)
+        If Not m_bCaptureModeSelected Then
+            TxtBoxMSG.Text = "Capture mode isn't selected successfully"
+            Exit Sub
+        End If
+        TxtBoxMSG.Text = "Place fingers on the sensor"
+
+        Me.BtnCapture.Enabled = False
+        Me.BtnStopCapture.Enabled = False
+        Me.BtnManualCapture.Enabled = False
+        Me.btnTakeAuto.Enabled = False
+        autoCaptureThread = New System.Threading.Thread(AddressOf AutoCaptureProcess)
+        autoCaptureThread.IsBackground = True
+        autoCaptureThread.Start()
+    End Sub
+
+    Private Sub AutoCaptureProcess()
+        Dim ResultValue As Integer
+        ResultValue = RS_SDK.RS_TakeImageWithAutoDetect(m_DeviceHandle, 5000, autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight)
+        Me.Invoke(New afterAutoCaptureCallback(AddressOf AfterAutoCapture), ResultValue)
+    End Sub
+
+    Private Sub AfterAutoCapture(ByVal captureResult As Integer)
+        Dim FVSegments(3) As IntPtr
+        Dim xCoordinate(3) As Integer
+        Dim yCoordinate(3) As Integer
+        Dim nSegmentHandle As Integer
+
+        If captureResult = 0 Or captureResult = 134 Then
+            Me.TxtBoxMSG.Text = "An image is captured successfully"
+            SaveSeqCheckTargetProcess(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight)
+            Select Case Me.CBCaptureCallback.SelectedIndex
+                Case RS_SAVE
+                    SaveImage(autoCapturedImageData)
+                Case RS_ENLARGE
+                    ViewImage(autoCapturedImageData)
+                Case RS_SEGMENT, RS_SEGMENTSAVE
+                    SegmentationImage(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight, m_DeviceHandle, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                    If Me.CBCaptureCallback.SelectedIndex = RS_SEGMENTSAVE Then
+                        SegmentationSaveImage(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                    End If
+                Case RS_SEQCHECK
+                    SequenceCheckProcess(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight)
+            End Select
+            RS_SDK.RS_FreeImageData(autoCapturedImageData)
+        Else
+            Dim ErrorString As String = ""
+            RS_GetErrString(captureResult, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+
+        Me.BtnCapture.Enabled = True
+        Me.BtnStopCapture.Enabled = False
+        Me.BtnManualCapture.Enabled = False
+        Me.btnTakeAuto.Enabled = True
+    End Sub
+
+    '// LFD Option: OFF is level 0, Level 1 to 6 are 1 to 6
+
+    Private Sub ReadLFDLevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadLFDLevel.Click
+        Dim level As Integer
+        Dim ResultValue As Integer = RS_SDK.RS_GetLFDLevel(m_DeviceHandle, level)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+        SelectLFDLevel.SelectedIndex = level
+    End Sub
+
+    Private Sub WriteLFDLevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteLFDLevel.Click
+        Dim ResultValue As Integer = RS_SDK.RS_SetLFDLevel(m_DeviceHandle, SelectLFDLevel.SelectedIndex)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+    End Sub
+
+    '// Calibrate
+
+    Private Sub Calibration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Calibration.Click
+        Dim ResultValue As Integer = RS_SDK.RS_Calibrate(m_DeviceHandle)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+        Me.TxtBoxMSG.Text = "The device is calibrated"
+    End Sub
+
+    '// Self Test: Illumination is test 0, Dirt is test 1
+
+    Private Sub SelfTests_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelfTests.Click
+        Dim ResultValue As Integer = RS_SDK.RS_SelfTest(m_DeviceHandle, SelfTestType.SelectedIndex)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+        Me.TxtBoxMSG.Text = "The " + SelfTestType.Text + " self test is passed"
+    End Sub
+
+    '// Read Key
+
+    Private Sub btnReadKey_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadKey.Click
+        Dim keyStatus As UInt32
+        Dim ResultValue As Integer = RS_SDK.RS_GetKeyStatus(m_DeviceHandle, keyStatus)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+            Exit Sub
+        End If
+        Me.TextBoxKeyStatus.Text = CStr(keyStatus)
+    End Sub
+
+    '// Beep: None, Beep1 and Beep2 are patterns 0 to 2
+
+    Private Sub btnEmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmit.Click
+        Dim ResultValue As Integer = RS_SDK.RS_Beep(m_DeviceHandle, CBBeep.SelectedIndex)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+    End Sub
+
+    '// LEDs: the On and Off buttons of a group share one handler
+
+    Private Sub btnModeLED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModeLEDOn.Click, btnModeLEDOff.Click
+        Dim ResultValue As Integer = RS_SDK.RS_SetModeLED(m_DeviceHandle, CBModeLED.SelectedIndex, sender Is btnModeLEDOn)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+    End Sub
+
+    Private Sub btnFingerLED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFingerLEDOn.Click, btnFingerLEDOff.Click
+        Dim ResultValue As Integer = RS_SDK.RS_SetFingerLED(m_DeviceHandle, CBFingerLEDIdx.SelectedIndex, CBFingerLEDColor.SelectedIndex, sender Is btnFingerLEDOn)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+    End Sub
+
+    Private Sub btnStatusLED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStatusLEDOn.Click, btnStatusLEDOff.Click
+        Dim ResultValue As Integer = RS_SDK.RS_SetStatusLED(m_DeviceHandle, CBStatusLED.SelectedIndex, sender Is btnStatusLEDOn)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+    End Sub
+
+    '// Wave: the chosen file's data is played on the device
+
+    Private Sub btnIOPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIOPlay.Click
+        OpenFileDialog1.Filter = "Wave files (*.wav)|*.wav"
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+
+        Dim waveData() As Byte = IO.File.ReadAllBytes(OpenFileDialog1.FileName)
+        Dim ResultValue As Integer = RS_SDK.RS_PlayWave(m_DeviceHandle, waveData, waveData.Length)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
+    End Sub
+
+    '// LCD
+
+    Private Sub btnIOResetLCD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIOResetLCD.Click
+        Dim ResultValue As Integer = RS_SDK.RS_ResetLCD(m_DeviceHandle)
+        If ResultValue <> 0 Then
+            Dim ErrorString As String = ""
+            RS_GetErrString(ResultValue, ErrorString)
+            Me.TxtBoxMSG.Text = ErrorString
+        End If
     End Sub
 
 End Class

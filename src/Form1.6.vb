@@ -408,5 +408,154 @@ Partial Public Class Form1
         PBViewWindow.Invalidate()
     End Sub
 
+    ''' <summary>
+    ''' Builds a cross overlay from the operator's fields; any empty field is rejected.
+    ''' </summary>
+    Private Sub ShowCross_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowCross.Click
+        Dim nRet As Integer = ERR_SUCCESS
+        Dim overlayInfo As New RS_SDK.RSOverlayCross
+        If m_CrossX.Text = "" Or m_CrossY.Text = "" Or m_CrossDX.Text = "" Or m_CrossDY.Text = "" Or m_CrossWidth.Text = "" Then
+            MessageBox.Show("Please set all the text boxes filled")
+            Return
+        End If
+
+        overlayInfo.centerPos.x = System.Convert.ToInt32(m_CrossX.Text)
+        overlayInfo.centerPos.y = System.Convert.ToInt32(m_CrossY.Text)
+        overlayInfo.rangeX = System.Convert.ToInt32(m_CrossDX.Text)
+        overlayInfo.rangeY = System.Convert.ToInt32(m_CrossDY.Text)
+        overlayInfo.width = System.Convert.ToInt32(m_CrossWidth.Text)
+
+        Dim color() As UInt64 = {&H0, &HFF, &HFF00, &HFF0000}       'RGB
+        Dim i As Int32 = 0
+        For i = 0 To 3
+            If i = SelectCrossColor.SelectedIndex Then
+                overlayInfo.color = color(i)
+            End If
+        Next
+
+        nRet = RS_SDK.RS_AddOverlayCross(m_DeviceHandle, overlayInfo, m_overlayHandle)
+        If nRet <> ERR_SUCCESS Then
+            Dim errStr As String = ""
+            RS_GetErrString(nRet, errStr)
+            TxtBoxMSG.Text = errStr
+        End If
+
+        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+        If nRet <> ERR_SUCCESS Then
+            Dim errStr As String = ""
+            RS_GetErrString(nRet, errStr)
+            TxtBoxMSG.Text = errStr
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Builds a line overlay from the operator's fields; any empty field is rejected.
+    ''' </summary>
+    Private Sub ShowLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowLine.Click
+        Dim nRet As Integer = ERR_SUCCESS
+        Dim overlayInfo As New RS_SDK.RSOverlayLine
+        If m_LineX1.Text = "" Or m_LineY1.Text = "" Or m_LineX2.Text = "" Or m_LineY2.Text = "" Or m_LineWidth.Text = "" Then
+            MessageBox.Show("Please set all the text boxes filled")
+            Return
+        End If
+
+        overlayInfo.startPos.x = System.Convert.ToInt32(m_LineX1.Text)
+        overlayInfo.startPos.y = System.Convert.ToInt32(m_LineY1.Text)
+        overlayInfo.endPos.x = System.Convert.ToInt32(m_LineX2.Text)
+        overlayInfo.endPos.y = System.Convert.ToInt32(m_LineY2.Text)
+        overlayInfo.width = System.Convert.ToInt32(m_LineWidth.Text)
+
+        Dim color() As UInt64 = {&H0, &HFF, &HFF00, &HFF0000}       'RGB
+        Dim i As Int32 = 0
+        For i = 0 To 3
+            If i = SelectLineColor.SelectedIndex Then
+                overlayInfo.color = color(i)
+            End If
+        Next
+
+        nRet = RS_SDK.RS_AddOverlayLine(m_DeviceHandle, overlayInfo, m_overlayHandle)
+        If nRet <> ERR_SUCCESS Then
+            Dim errStr As String = ""
+            RS_GetErrString(nRet, errStr)
+            TxtBoxMSG.Text = errStr
+        End If
+
+        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+        If nRet <> ERR_SUCCESS Then
+            Dim errStr As String = ""
+            RS_GetErrString(nRet, errStr)
+            TxtBoxMSG.Text = errStr
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Builds a quadrangle overlay from the four corners in the operator's fields; any empty field
+    ''' is rejected.
+    ''' </summary>
+    Private Sub ShowQuadrangle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowQuadrangle.Click
+        Dim nRet As Integer = ERR_SUCCESS
+        Dim overlayInfo As New RS_SDK.RSOverlayQuadrangle
+        Dim cornerX() As TextBox = {m_QuadX1, m_QuadX2, m_QuadX3, m_QuadX4}
+        Dim cornerY() As TextBox = {m_QuadY1, m_QuadY2, m_QuadY3, m_QuadY4}
+        Dim i As Int32 = 0
+        For i = 0 To 3
+            If cornerX(i).Text = "" Or cornerY(i).Text = "" Or m_QuadWidth.Text = "" Then
+                MessageBox.Show("Please set all the text boxes filled")
+                Return
+            End If
+        Next
+
+        ReDim overlayInfo.pos(3)
+        For i = 0 To 3
+            overlayInfo.pos(i).x = System.Convert.ToInt32(cornerX(i).Text)
+            overlayInfo.pos(i).y = System.Convert.ToInt32(cornerY(i).Text)
+        Next
+        overlayInfo.width = System.Convert.ToInt32(m_QuadWidth.Text)
+
+        Dim color() As UInt64 = {&H0, &HFF, &HFF00, &HFF0000}       'RGB
+        For i = 0 To 3
+            If i = SelectQuadColor.SelectedIndex Then
+                overlayInfo.color = color(i)
+            End If
+        Next
+
+        nRet = RS_SDK.RS_AddOverlayQuadrangle(m_DeviceHandle, overlayInfo, m_overlayHandle)
+        If nRet <> ERR_SUCCESS Then
+            Dim errStr As String = ""
+            RS_GetErrString(nRet, errStr)
+            TxtBoxMSG.Text = errStr
+        End If
+
+        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+        If nRet <> ERR_SUCCESS Then
+            Dim errStr As String = ""
+            RS_GetErrString(nRet, errStr)
+            TxtBoxMSG.Text = errStr
+        End If
+    End Sub
+
+    Private Sub ClearAllOverlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearAllOverlay.Click
+        Dim nRet As Int32
+        nRet = RS_SDK.RS_RemoveAllOverlay(m_DeviceHandle)
+        If nRet <> ERR_SUCCESS Then
+            Dim errStr As String = ""
+            RS_GetErrString(nRet, errStr)
+            TxtBoxMSG.Text = errStr
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Show All and Hide All act on every overlay of the device at once.
+    ''' </summary>
+    Private Sub ShowAlloverlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowAlloverlay.Click, HideAlloverlay.Click
+        Dim nRet As Int32
+        nRet = RS_SDK.RS_ShowAllOverlay(m_DeviceHandle, sender Is ShowAlloverlay)
+        If nRet <> ERR_SUCCESS Then
+            Dim errStr As String = ""
+            RS_GetErrString(nRet, errStr)
+            TxtBoxMSG.Text = errStr
+        End If
+    End Sub
+
 
 End Class
