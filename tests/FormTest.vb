@@ -76,7 +76,7 @@ Public MustInherit Class FormTest
     End Sub
 
     ''' <summary>
-    ''' Answers each dialog the program shows next by clicking the button with this text; a
+    ''' Answers the next dialog the program shows by clicking the button with this text; a
     ''' message box's text, or else the dialog's title, is kept in dialogs.
     ''' </summary>
     Protected Sub Answer(ByVal buttonText As String)
@@ -90,6 +90,7 @@ Public MustInherit Class FormTest
                     If button Is Nothing Then Continue For
                     Dim text As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     dialogs.Add(If(text Is Nothing, dialog.Text, CStr(text.GetValue(dialog))))
+                    timer.Dispose()
                     button.PerformClick()
                     Exit For
                 Next
