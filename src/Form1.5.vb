@@ -962,7 +962,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnKeyActivate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKeyActivate.Click
-        Dim keyActivateCallback As New RS_SDK.RSKeypadCallback(AddressOf KeyCallback)
+        keyActivateCallback = New RS_SDK.RSKeypadCallback(AddressOf KeyCallback)
         Dim keypadMask As UInt32
         Dim keyActivateIdx As Integer = Me.CBKey.SelectedIndex
         ' Maps combo index to a key bitmask. Index 4's mask 5 is the masks of indexes 5 and 3

@@ -266,6 +266,9 @@ Partial Public Class Form1
     ''' </summary>
     Private captureCallback As RS_SDK.RSRawCaptureCallback
 
+    '' Keypad callback, kept here while the device may call it.
+    Private keyActivateCallback As RS_SDK.RSKeypadCallback
+
     '' Auto Capture thread
     Private autoCaptureThread As Thread
 

@@ -92,21 +92,23 @@ Public Class CaptureTests
     Public Sub TakeAutoSavesTheImageUnlessCancelled()
         Platen(400, 500, Function(x, y) If(y < 250, x * 255 \ 399, 0))
         form.CBCaptureCallback.SelectedIndex = 1
-        form.fileDialog.FileName = Path.Combine(folder, "take.bmp")
+        Dim file As String = NewFile("take.bmp")
+        form.fileDialog.FileName = file
         Answer("Save")
         TakeAuto(FLAT_SINGLE)
-        Assert.Equal("The image is saved to " + Path.Combine(folder, "take.bmp"), Message)
-        Using saved As New Bitmap(Path.Combine(folder, "take.bmp"))
+        Assert.Equal("The image is saved to " + file, Message)
+        Using saved As New Bitmap(file)
             Assert.Equal(New Size(400, 500), saved.Size)
             Assert.Equal(255, saved.GetPixel(399, 0).R)
             Assert.Equal(127, saved.GetPixel(200, 10).R)
             Assert.Equal(0, saved.GetPixel(200, 400).R)
         End Using
 
-        form.fileDialog.FileName = Path.Combine(folder, "cancelled.bmp")
+        file = NewFile("cancelled.bmp")
+        form.fileDialog.FileName = file
         Answer("Cancel")
         TakeAuto(FLAT_SINGLE)
-        Assert.False(File.Exists(Path.Combine(folder, "cancelled.bmp")))
+        Assert.False(IO.File.Exists(file))
     End Sub
 
     <Fact>
@@ -143,22 +145,24 @@ Public Class CaptureTests
     <Fact>
     Public Sub SegmentAndSaveWritesEachSegment()
         form.CBCaptureCallback.SelectedIndex = SEGMENT_SAVE
-        form.fileDialog.FileName = Path.Combine(folder, "seg.bmp")
+        Dim saved As String = Path.GetDirectoryName(NewFile(""))
+        form.fileDialog.FileName = Path.Combine(saved, "seg.bmp")
         Answer("Save")
         Capture(FLAT_TWO)
-        For Each name As String In {"seg_1.bmp", "seg_2.bmp"}
-            Using segment As New Bitmap(Path.Combine(folder, name))
+        Assert.Equal({"seg_1.bmp", "seg_2.bmp"}, Directory.GetFiles(saved).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        For Each file As String In Directory.GetFiles(saved)
+            Using segment As New Bitmap(file)
                 Assert.Equal(New Size(256, 320), segment.Size)
             End Using
         Next
-        Assert.False(File.Exists(Path.Combine(folder, "seg_3.bmp")))
 
         form.setSegmentSize.Checked = True
         form.segWidth.Text = "200" : form.segHeight.Text = "300"
-        form.fileDialog.FileName = Path.Combine(folder, "sized.bmp")
+        Dim sized As String = NewFile("sized.bmp")
+        form.fileDialog.FileName = sized
         Answer("Save")
         Capture(FLAT_TWO)
-        Using segment As New Bitmap(Path.Combine(folder, "sized_2.bmp"))
+        Using segment As New Bitmap(sized.Replace("sized.bmp", "sized_2.bmp"))
             Assert.Equal(New Size(200, 300), segment.Size)
         End Using
     End Sub

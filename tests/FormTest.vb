@@ -107,6 +107,14 @@ Public MustInherit Class FormTest
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' A path in a new empty folder, for a file dialog: Mono's dialog can deadlock when it is
+    ''' answered while it still makes thumbnails of the images in its folder.
+    ''' </summary>
+    Protected Function NewFile(ByVal name As String) As String
+        Return Path.Combine(Directory.CreateDirectory(Path.Combine(folder, Path.GetRandomFileName())).FullName, name)
+    End Function
+
     ''' <summary>Lays a binary PGM image on the sensor; pixel(x, y) gives each grey value.</summary>
     Protected Sub Platen(ByVal width As Integer, ByVal height As Integer, ByVal pixel As Func(Of Integer, Integer, Integer))
         Dim file As String = Path.Combine(folder, "platen.pgm")
