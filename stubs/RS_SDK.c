@@ -285,7 +285,7 @@ int RS_GetCaptureStatusStringChar(int statusCode, char *text)
 
 static int set_mode(Device *d, int mode, int direction, int option)
 {
-    if (direction < 0 || direction > 2) return ERR_INVALID_PARAMETER;
+    if (direction < 0 || direction > 2 || option < 0 || option > 4) return ERR_INVALID_PARAMETER;
     if (mode == CUSTOM_MODE) {
         if (d->areaW <= 0) return ERR_INVALID_PARAMETER;
         d->width = d->areaW;
@@ -311,7 +311,6 @@ int RS_SetCaptureMode(int deviceHandle, int captureMode, int captureOption, int 
 {
     (void)applyNow;
     DEVICE(deviceHandle);
-    if (captureOption < 0 || captureOption > 4) RETURN(ERR_INVALID_PARAMETER);
     RETURN(set_mode(d, captureMode, d->direction, captureOption));
 }
 
@@ -320,7 +319,6 @@ int RS_SetCaptureModeWithDir(int deviceHandle, int captureMode, int captureDir, 
 {
     (void)applyNow;
     DEVICE(deviceHandle);
-    if (captureOption < 0 || captureOption > 4) RETURN(ERR_INVALID_PARAMETER);
     RETURN(set_mode(d, captureMode, captureDir, captureOption));
 }
 
@@ -329,8 +327,7 @@ int RS_SetManualCaptureMode(int deviceHandle, int x, int y, int width, int heigh
 {
     (void)applyNow;
     DEVICE(deviceHandle);
-    if (x < 0 || y < 0 || width < 1 || height < 1 || x + width > SENSOR_W ||
-        y + height > SENSOR_H || captureOption < 0 || captureOption > 4)
+    if (x < 0 || y < 0 || width < 1 || height < 1 || x + width > SENSOR_W || y + height > SENSOR_H)
         RETURN(ERR_INVALID_PARAMETER);
     d->areaX = x;
     d->areaY = y;
