@@ -297,14 +297,12 @@ Partial Public Class Form1
                 Exit For
             End If
         Next
-        ' Mode 0 returns here without touching the device. This is what makes the call from
-        ' Form1_Load and BtnExitDevice_Click possible without a valid handle.
-        If m_captureMode = 0 Then Exit Sub
+        ' Mode 0 touches no device and only disables capture below. This is what makes the call
+        ' from Form1_Load and BtnExitDevice_Click possible without a valid handle.
         If m_captureMode = 255 Then
             Me.Update()
-            ' All four custom-area values are required. CInt throws on non-numeric text, so each
-            ' box must hold a whole number.
-            If customCaptX.Text = "" Or customCaptY.Text = "" Or customCaptW.Text = "" Or customCaptH.Text = "" Then
+            ' All four custom-area values are required, each a whole number.
+            If Not Integer.TryParse(customCaptX.Text, Nothing) Or Not Integer.TryParse(customCaptY.Text, Nothing) Or Not Integer.TryParse(customCaptW.Text, Nothing) Or Not Integer.TryParse(customCaptH.Text, Nothing) Then
                 MessageBox.Show("Please set all the text boxes filled")
                 m_bCaptureModeSelected = False
                 Exit Sub
@@ -314,7 +312,7 @@ Partial Public Class Form1
             m_nCustomCaptW = CInt(customCaptW.Text)
             m_nCustomCaptH = CInt(customCaptH.Text)
             ResultValue = RS_SDK.RS_SetManualCaptureMode(m_DeviceHandle, m_nCustomCaptX, m_nCustomCaptY, m_nCustomCaptW, m_nCustomCaptH, 0, True)
-        Else
+        ElseIf m_captureMode <> 0 Then
             ' Only these modes set m_slapType and m_fingerCount. Any other mode leaves the values
             ' from the previous selection.
             Select Case m_captureMode
@@ -357,7 +355,8 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        m_ImageWidth = m_ImageHeight = 0
+        m_ImageWidth = 0
+        m_ImageHeight = 0
         Me.TxtBoxImageInfo.Text = ""
 
         If Me.CBCaptureMode.SelectedIndex = 0 Then
@@ -529,7 +528,10 @@ Partial Public Class Form1
             colorPallete.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
         Next grayIndex
         bitmap1.Palette = colorPallete
+        ' The previous frame is disposed once it is no longer shown.
+        Dim previousImage As Image = Me.PBViewWindow.Image
         Me.PBViewWindow.Image = bitmap1
+        If previousImage IsNot Nothing Then previousImage.Dispose()
 
         ' nStatus is turned into guidance text for the user each frame.
         RS_GetCaptureStatusString(nStatus, ErrorString)
@@ -561,9 +563,14 @@ Partial Public Class Form1
         ' handler never reads the native pointer.
         Copy(pbyImgData, previewData, 0, nWidth * nHeight)
 
-        PBViewWindow.Image = Nothing
-        PBViewWindow.BackColor = Color.Empty
-        PBViewWindow.Invalidate()
+        ' The preview box belongs to the UI thread, so it is cleared there. The frame it drops is
+        ' disposed at once rather than left to the garbage collector.
+        Me.Invoke(New MethodInvoker(Sub()
+                                        If PBViewWindow.Image IsNot Nothing Then PBViewWindow.Image.Dispose()
+                                        PBViewWindow.Image = Nothing
+                                        PBViewWindow.BackColor = Color.Empty
+                                        PBViewWindow.Invalidate()
+                                    End Sub))
 
         Dim localPreviewCallBack As New RSRawPreviewCallback(AddressOf PreviewCallbackInt)
         ' Invoke blocks this thread until the bitmap has been built on the UI thread.
@@ -751,8 +758,11 @@ Partial Public Class Form1
         direction = CBRollCaptureOptionsDirection.SelectedIndex
         ' Reverse of GetRollFingerOption: index 0 is sent as profile 1.
         profile = CBRollCaptureOptionsProfile.SelectedIndex + 1 '' SDK starts at 1 instead of 0
-        ' CInt throws if the timeout box does not hold a number.
-        timeout = CInt(TxtBoxRollTimeout.Text)
+        ' The timeout box must hold a whole number; else nothing is written.
+        If Not Integer.TryParse(TxtBoxRollTimeout.Text, timeout) Then
+            MessageBox.Show("Please set all the text boxes filled")
+            Return ERR_SUCCESS
+        End If
 
         ResultValue = RS_SDK.RS_SetRollFingerOption(m_DeviceHandle, direction, timeout, profile)
         If ResultValue <> 0 Then
@@ -890,7 +900,9 @@ Partial Public Class Form1
         autoCaptureOption = CBAutoCaptureOption.SelectedIndex
 
         ResultValue = RS_SDK.RS_SetCaptureMode(m_DeviceHandle, captureMode, autoCaptureOption, True)
-
+        If ResultValue <> 0 Then
+            Return ResultValue
+        End If
 
         ' The steps follow the order listed above the function; each one returns on error before
         ' the next runs.
@@ -916,8 +928,11 @@ Partial Public Class Form1
 
         postContrast = CKBPostContrast.Checked
         postNoise = CKBPostNoise.Checked
-        ' CInt throws if the reduction-level box does not hold a number.
-        postReductionLevel = CInt(TxtBoxReductionLevel.Text)
+        ' The reduction-level box must hold a whole number; else post-processing is not written.
+        If Not Integer.TryParse(TxtBoxReductionLevel.Text, postReductionLevel) Then
+            MessageBox.Show("Please set all the text boxes filled")
+            Return ResultValue
+        End If
         ResultValue = RS_SDK.RS_SetPostProcessingEx(m_DeviceHandle, postContrast, postNoise, postReductionLevel)
 
         ' A post-processing error is not shown here; btnWriteCaptureOptions_Click reports it.
@@ -1078,8 +1093,10 @@ Partial Public Class Form1
         m_nCustomSegWidth = 0
         m_nCustomSegHeight = 0
         If Me.setSegmentSize.Checked Then
-            m_nCustomSegWidth = CInt(segWidth.Text)
-            m_nCustomSegHeight = CInt(segHeight.Text)
+            If Not Integer.TryParse(segWidth.Text, m_nCustomSegWidth) Or Not Integer.TryParse(segHeight.Text, m_nCustomSegHeight) Then
+                MessageBox.Show("Please set all the text boxes filled")
+                Exit Sub
+            End If
         End If
 
         nSegmentHandle = 0

@@ -15,14 +15,14 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Builds a text overlay from the operator's fields. Only empty X or Y fields are rejected
-    ''' here.
+    ''' Builds a text overlay from the operator's fields. Only X or Y fields that hold no whole
+    ''' number, or no size chosen, are rejected here.
     ''' </summary>
     Private Sub ShowText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowText.Click
 
         Dim nRet As Integer = ERR_SUCCESS
         Dim overlayInfo As New RS_SDK.RSOverlayText
-        If m_TextX.Text = "" Or m_TextY.Text = "" Then
+        If Not Integer.TryParse(m_TextX.Text, Nothing) Or Not Integer.TryParse(m_TextY.Text, Nothing) Or SelectTextSize.SelectedIndex = -1 Then
             MessageBox.Show("Please set all the text boxes filled")
             Return
         End If
@@ -34,8 +34,8 @@ Partial Public Class Form1
         ' order must match the SDK's alignment order.
         overlayInfo.alignment = SelectTextAlign.SelectedIndex '0 ~ 8
 
-        ' SelectTextSize index maps to points, e.g. index 3 gives 14. With no selection, fontSize
-        ' is never set.
+        ' SelectTextSize index maps to points, e.g. index 3 gives 14. A size must be chosen: no font
+        ' can be made with a size of 0.
         Dim fontSize() As Int32 = {8, 10, 12, 14, 16, 18, 20, 24, 28}
         Dim color() As UInt64 = {&H0, &HFF, &HFF00, &HFF0000}       'RGB 
         Dim i As Int32 = 0
@@ -53,11 +53,11 @@ Partial Public Class Form1
         Next
 
         Dim bytesTxt() As Byte
-        ' VB array bounds are inclusive, so this holds 129 bytes. They start at zero, so text
-        ' shorter than that is followed by a zero byte.
+        ' VB array bounds are inclusive, so this holds 129 bytes. They start at zero, and the SDK
+        ' takes the first 128, so the text is cut to 127 chars to keep a zero byte after it.
         Dim bytesText2(128) As Byte    '128 char
         Dim countOverlayChar As Integer
-        countOverlayChar = m_Text.Text.Length
+        countOverlayChar = Math.Min(m_Text.Text.Length, 127)
         ReDim bytesTxt(m_Text.Text.Length)
         ' ASCII gives one byte per char, and any non-ASCII char becomes "?", so the byte count
         ' equals Text.Length.
@@ -70,15 +70,16 @@ Partial Public Class Form1
         overlayInfo.text = bytesText2
 
         ' fontName is filled from the name the Font object reports, not from the literal passed
-        ' here.
+        ' here, one ASCII byte per char.
         Dim myFont As New Font("System", overlayInfo.fontSize)
 
         Dim fontSiz As Int32 = System.Convert.ToInt32(myFont.Size)
         Dim fontNameLen As Int32 = myFont.Name.Length
         Dim fontStr As String = myFont.Name
         Dim abByte(32) As Byte
-        Buffer.BlockCopy(myFont.Name.ToCharArray, 0, abByte, 0, fontNameLen)
+        Buffer.BlockCopy(System.Text.Encoding.ASCII.GetBytes(myFont.Name), 0, abByte, 0, fontNameLen)
         overlayInfo.fontName = abByte
+        myFont.Dispose()
 
         ' The add call writes the new overlay's handle into m_overlayHandle. RS_ShowOverlay below
         ' is passed that handle.
@@ -87,6 +88,7 @@ Partial Public Class Form1
             Dim errStr As String = ""
             RS_GetErrString(nRet, errStr)
             TxtBoxMSG.Text = errStr
+            Return
         End If
 
         nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
@@ -158,14 +160,16 @@ Partial Public Class Form1
             Dim fontNameLen As Int32 = myFont.Name.Length
             Dim fontStr As String = myFont.Name
             Dim abByte(32) As Byte
-            Buffer.BlockCopy(myFont.Name.ToCharArray, 0, abByte, 0, fontNameLen)
+            Buffer.BlockCopy(System.Text.Encoding.ASCII.GetBytes(myFont.Name), 0, abByte, 0, fontNameLen)
             overlayInfo.fontName = abByte
+            myFont.Dispose()
 
             nRet = RS_SDK.RS_AddOverlayText(m_DeviceHandle, overlayInfo, m_overlayHandle)
             If nRet <> ERR_SUCCESS Then
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)
                 TxtBoxMSG.Text = errStr
+                Return
             End If
 
             nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
@@ -199,6 +203,7 @@ Partial Public Class Form1
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)
                 TxtBoxMSG.Text = errStr
+                Return
             End If
 
             nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
@@ -230,6 +235,7 @@ Partial Public Class Form1
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)
                 TxtBoxMSG.Text = errStr
+                Return
             End If
 
             nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
@@ -271,6 +277,7 @@ Partial Public Class Form1
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)
                 TxtBoxMSG.Text = errStr
+                Return
             End If
 
             nRet = RS_SDK.RS_ShowOverlay(line, &H1)
@@ -370,6 +377,7 @@ Partial Public Class Form1
                     TxtBoxMSG.Text = errStr
                 End If
 
+                RS_SDK.RS_RegisterAdvPreviewCallback(m_DeviceHandle, Nothing)
                 nRet = RS_SDK.RS_RegisterPreviewCallback(m_DeviceHandle, Me.previewCallback)
                 If nRet <> ERR_SUCCESS Then
                     Dim errStr As String = ""
@@ -389,6 +397,7 @@ Partial Public Class Form1
                     TxtBoxMSG.Text = errStr
                 End If
 
+                RS_SDK.RS_RegisterPreviewCallback(m_DeviceHandle, Nothing)
                 nRet = RS_SDK.RS_RegisterAdvPreviewCallback(m_DeviceHandle, Me.advPreviewCallback)
                 If nRet <> ERR_SUCCESS Then
                     Dim errStr As String = ""
@@ -409,12 +418,13 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Builds a cross overlay from the operator's fields; any empty field is rejected.
+    ''' Builds a cross overlay from the operator's fields; any field that holds no whole number is
+    ''' rejected.
     ''' </summary>
     Private Sub ShowCross_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowCross.Click
         Dim nRet As Integer = ERR_SUCCESS
         Dim overlayInfo As New RS_SDK.RSOverlayCross
-        If m_CrossX.Text = "" Or m_CrossY.Text = "" Or m_CrossDX.Text = "" Or m_CrossDY.Text = "" Or m_CrossWidth.Text = "" Then
+        If Not Integer.TryParse(m_CrossX.Text, Nothing) Or Not Integer.TryParse(m_CrossY.Text, Nothing) Or Not Integer.TryParse(m_CrossDX.Text, Nothing) Or Not Integer.TryParse(m_CrossDY.Text, Nothing) Or Not Integer.TryParse(m_CrossWidth.Text, Nothing) Then
             MessageBox.Show("Please set all the text boxes filled")
             Return
         End If
@@ -438,6 +448,7 @@ Partial Public Class Form1
             Dim errStr As String = ""
             RS_GetErrString(nRet, errStr)
             TxtBoxMSG.Text = errStr
+            Return
         End If
 
         nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
@@ -449,12 +460,13 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Builds a line overlay from the operator's fields; any empty field is rejected.
+    ''' Builds a line overlay from the operator's fields; any field that holds no whole number is
+    ''' rejected.
     ''' </summary>
     Private Sub ShowLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowLine.Click
         Dim nRet As Integer = ERR_SUCCESS
         Dim overlayInfo As New RS_SDK.RSOverlayLine
-        If m_LineX1.Text = "" Or m_LineY1.Text = "" Or m_LineX2.Text = "" Or m_LineY2.Text = "" Or m_LineWidth.Text = "" Then
+        If Not Integer.TryParse(m_LineX1.Text, Nothing) Or Not Integer.TryParse(m_LineY1.Text, Nothing) Or Not Integer.TryParse(m_LineX2.Text, Nothing) Or Not Integer.TryParse(m_LineY2.Text, Nothing) Or Not Integer.TryParse(m_LineWidth.Text, Nothing) Then
             MessageBox.Show("Please set all the text boxes filled")
             Return
         End If
@@ -478,6 +490,7 @@ Partial Public Class Form1
             Dim errStr As String = ""
             RS_GetErrString(nRet, errStr)
             TxtBoxMSG.Text = errStr
+            Return
         End If
 
         nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
@@ -489,8 +502,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Builds a quadrangle overlay from the four corners in the operator's fields; any empty field
-    ''' is rejected.
+    ''' Builds a quadrangle overlay from the four corners in the operator's fields; any field that
+    ''' holds no whole number is rejected.
     ''' </summary>
     Private Sub ShowQuadrangle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowQuadrangle.Click
         Dim nRet As Integer = ERR_SUCCESS
@@ -499,7 +512,7 @@ Partial Public Class Form1
         Dim cornerY() As TextBox = {m_QuadY1, m_QuadY2, m_QuadY3, m_QuadY4}
         Dim i As Int32 = 0
         For i = 0 To 3
-            If cornerX(i).Text = "" Or cornerY(i).Text = "" Or m_QuadWidth.Text = "" Then
+            If Not Integer.TryParse(cornerX(i).Text, Nothing) Or Not Integer.TryParse(cornerY(i).Text, Nothing) Or Not Integer.TryParse(m_QuadWidth.Text, Nothing) Then
                 MessageBox.Show("Please set all the text boxes filled")
                 Return
             End If
@@ -524,6 +537,7 @@ Partial Public Class Form1
             Dim errStr As String = ""
             RS_GetErrString(nRet, errStr)
             TxtBoxMSG.Text = errStr
+            Return
         End If
 
         nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)

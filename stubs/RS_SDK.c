@@ -113,7 +113,7 @@ typedef void (*RawCallback)(int, int, unsigned char *, int, int);
 typedef void (*AdvCallback)(int, int, unsigned char *, int, int, int, int);
 typedef void (*KeyCallback)(int, unsigned);
 
-typedef struct { int handle, shown; char what[200]; } Overlay;
+typedef struct { int handle, shown; char what[256]; } Overlay;
 
 typedef struct {
     int open;
@@ -994,8 +994,8 @@ static int add_overlay(int deviceHandle, int *overlayHandle, const char *format,
 
 int RS_AddOverlayText(int deviceHandle, const RSOverlayText *t, int *overlayHandle)
 {
-    return add_overlay(deviceHandle, overlayHandle, "text \"%.128s\" at (%d,%d), align %d, %d pt, colour %06X",
-                       t->text, t->pos.x, t->pos.y, t->alignment, t->fontSize, t->color);
+    return add_overlay(deviceHandle, overlayHandle, "text \"%.128s\" at (%d,%d), align %d, %d pt, colour %06X, font \"%.32s\"",
+                       t->text, t->pos.x, t->pos.y, t->alignment, t->fontSize, t->color, t->fontName);
 }
 
 int RS_AddOverlayCross(int deviceHandle, const RSOverlayCross *c, int *overlayHandle)

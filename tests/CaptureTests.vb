@@ -35,6 +35,9 @@ Public Class CaptureTests
         Assert.True(form.BtnCapture.Enabled And form.btnTakeAuto.Enabled)
         form.CBCaptureMode.SelectedIndex = FLAT_FOUR_LEFT
         Assert.Equal("1600 x 1500", form.TxtBoxImageInfo.Text)
+        form.CBCaptureMode.SelectedIndex = 0
+        Assert.Equal("Capture is disabled", Message)
+        Assert.False(form.BtnCapture.Enabled Or form.btnTakeAuto.Enabled)
     End Sub
 
     <Fact>
@@ -57,6 +60,13 @@ Public Class CaptureTests
         Answer("OK")
         form.CBCaptureMode.SelectedIndex = CUSTOM
         Assert.Equal({"Please set all the text boxes filled"}, dialogs)
+        Assert.False(form.BtnCapture.Enabled)
+
+        form.customCaptW.Text = "3OO"
+        form.CBCaptureMode.SelectedIndex = 0
+        Answer("OK")
+        form.CBCaptureMode.SelectedIndex = CUSTOM
+        Assert.Equal(Enumerable.Repeat("Please set all the text boxes filled", 2), dialogs)
         Assert.False(form.BtnCapture.Enabled)
     End Sub
 
@@ -165,6 +175,15 @@ Public Class CaptureTests
         Using segment As New Bitmap(sized.Replace("sized.bmp", "sized_2.bmp"))
             Assert.Equal(New Size(200, 300), segment.Size)
         End Using
+
+        ' a size box left empty asks for it and writes nothing
+        form.segHeight.Text = ""
+        form.CBAutoCapture.Checked = False
+        form.BtnCapture.PerformClick()
+        WaitFor(Function() False, 500)
+        Answer("OK")
+        form.BtnManualCapture.PerformClick()
+        Assert.Equal("Please set all the text boxes filled", dialogs.Last())
     End Sub
 
     <Fact>

@@ -43,9 +43,11 @@ Public Class DeviceTests
     <Fact>
     Public Sub ExitDeviceReleasesIt()
         OpenDevice()
+        form.CBCaptureMode.SelectedIndex = 2
         form.BtnExitDevice.PerformClick()
         Assert.Equal("The device is released. You have to init the device again to reuse it", Message)
         Assert.True(form.BtnInitDevice.Enabled)
+        Assert.False(form.BtnCapture.Enabled Or form.btnTakeAuto.Enabled)
         Dim info As New RealScanUIVBDNet.RS_SDK.RSDeviceInfo
         Assert.NotEqual(0, RealScanUIVBDNet.RS_SDK.RS_GetDeviceInfo(0, info))
         form.BtnInitDevice.PerformClick()

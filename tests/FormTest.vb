@@ -42,6 +42,7 @@ Public MustInherit Class FormTest
         WaitFor(Function() False, 200)
         form.Close()
         Application.DoEvents()
+        Control.CheckForIllegalCrossThreadCalls = False
         Directory.Delete(folder, True)
     End Sub
 

@@ -22,6 +22,11 @@ Public Class OptionTests
         Assert.Equal("High", form.CBRollCaptureOptionsProfile.Text)
         Assert.Equal("R to L", form.CBRollCaptureOptionsDirection.Text)
         Assert.Equal("1500", form.TxtBoxRollTimeout.Text)
+
+        form.TxtBoxRollTimeout.Text = "1.5s"
+        Answer("OK")
+        form.btnRollCaptureOptionsWrite.PerformClick()
+        Assert.Equal({"Please set all the text boxes filled"}, dialogs)
     End Sub
 
     <Fact>
@@ -48,6 +53,11 @@ Public Class OptionTests
         form.TxtBoxReductionLevel.Text = "500"
         form.btnWriteCaptureOptions.PerformClick()
         Assert.Equal("A parameter is out of range", Message)
+
+        form.TxtBoxReductionLevel.Text = ""
+        Answer("OK")
+        form.btnWriteCaptureOptions.PerformClick()
+        Assert.Equal({"Please set all the text boxes filled"}, dialogs)
     End Sub
 
     <Fact>

@@ -14,6 +14,8 @@ Public Class PreviewOverlayTests
 
     <Fact>
     Public Sub CallbackPreviewShowsFrameAfterFrame()
+        ' the frames come on the device's thread, where touching a control now throws
+        Control.CheckForIllegalCrossThreadCalls = True
         OpenDevice()
         form.BtnCallback.Checked = True
         StartCapture(False)
@@ -58,7 +60,7 @@ Public Class PreviewOverlayTests
         Next
         Dim area As Size = form.PBViewWindow.ClientSize
         Dim log As String = DeviceLog()
-        Assert.Contains("added: text ""Test Message"" at (0,0), align 0, 24 pt, colour 0000FF", log)
+        Assert.Contains("added: text ""Test Message"" at (0,0), align 0, 24 pt, colour 0000FF, font """ + New Font("System", 24).Name + """", log)
         Assert.Contains(String.Format("added: cross at ({0},{1}), range 10 x 10, width 5, colour 0000FF", area.Width \ 2, area.Height \ 2), log)
         Assert.Contains(String.Format("added: line (0,{1})-({0},{1}), width 5, colour 0000FF", area.Width, area.Height \ 2), log)
         Assert.Contains(String.Format("added: quadrangle (0,0) ({0},0) ({0},{1}) (0,{1}), width 5, colour 0000FF", area.Width - 1, area.Height - 1), log)
@@ -72,7 +74,7 @@ Public Class PreviewOverlayTests
         form.TCTabDevice.SelectedTab = form.TabPage4
         form.OverlayType.SelectedIndex = 1
         form.OverlayDraw.PerformClick()
-        Assert.Equal("The overlay handle is unknown", Message)
+        Assert.Equal("The device is not initialized", Message)
         For Each button As Button In {form.ClearAllOverlays, form.ClearAllOverlay, form.ShowAlloverlay, form.HideAlloverlay}
             form.TxtBoxMSG.Clear()
             button.PerformClick()
@@ -103,7 +105,7 @@ Public Class PreviewOverlayTests
         form.ClearAllOverlay.PerformClick()
 
         Dim log As String = DeviceLog()
-        Assert.Contains("added: text ""Hello"" at (10,20), align 1, 14 pt, colour 00FF00", log)
+        Assert.Contains("added: text ""Hello"" at (10,20), align 1, 14 pt, colour 00FF00, font """ + New Font("System", 14).Name + """", log)
         Assert.Contains("added: cross at (50,60), range 7 x 8, width 3, colour FF0000", log)
         Assert.Contains("added: line (1,2)-(3,4), width 2, colour 000000", log)
         Assert.Contains("added: quadrangle (1,1) (9,1) (9,9) (1,9), width 1, colour 0000FF", log)
@@ -112,6 +114,20 @@ Public Class PreviewOverlayTests
         Assert.Contains("all 4 overlay(s) shown", log)
         Assert.Contains("all 4 overlay(s) removed", log)
         Assert.Equal("Select the capture mode", Message)
+
+        ' a text longer than the device's field is cut, leaving room for its terminating zero
+        form.m_Text.Text = New String("a"c, 200)
+        form.ShowText.PerformClick()
+        Assert.Contains("added: text """ + New String("a"c, 127) + """ at", DeviceLog())
+
+        ' a field that holds no whole number is refused like an empty one
+        form.m_TextY.Text = "2O" : form.m_CrossDX.Text = "7.5" : form.m_LineWidth.Text = "x" : form.m_QuadX3.Text = "9a"
+        For Each button As Button In {form.ShowText, form.ShowCross, form.ShowLine, form.ShowQuadrangle}
+            Answer("OK")
+            button.PerformClick()
+        Next
+        Assert.Equal(Enumerable.Repeat("Please set all the text boxes filled", 4), dialogs)
+        Assert.Equal(5, System.Text.RegularExpressions.Regex.Matches(DeviceLog(), "added").Count)
     End Sub
 
     <Fact>
@@ -122,7 +138,11 @@ Public Class PreviewOverlayTests
             Answer("OK")
             button.PerformClick()
         Next
-        Assert.Equal(Enumerable.Repeat("Please set all the text boxes filled", 4), dialogs)
+        ' a text overlay needs a size too
+        form.m_TextX.Text = "1" : form.m_TextY.Text = "2"
+        Answer("OK")
+        form.ShowText.PerformClick()
+        Assert.Equal(Enumerable.Repeat("Please set all the text boxes filled", 5), dialogs)
         Assert.DoesNotContain("added", DeviceLog())
     End Sub
 End Class
