@@ -1,3 +1,8 @@
+Imports System.Runtime.InteropServices.Marshal
+Imports System.Drawing.Imaging
+Imports System.Drawing
+Imports System.Windows.Forms
+
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -33,4 +38,9 @@ Partial Class Form1
     Friend WithEvents SeqCheckListBox As System.Windows.Forms.CheckedListBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents TxtBoxSerialNum As System.Windows.Forms.TextBox
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
 End Class
