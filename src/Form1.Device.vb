@@ -416,7 +416,7 @@ Partial Public Class Form1
         Dim xCoordinate(3) As Integer
         Dim yCoordinate(3) As Integer
 
-        Dim nSegmentHandle As Integer
+        Dim numOfSegments As Integer
 
         ' Code 134 is handled as a success, the same as 0, matching the manual-trigger path.
         If nErrorCode <> 0 And nErrorCode <> 134 Then
@@ -439,11 +439,11 @@ Partial Public Class Form1
             ElseIf Me.CBCaptureCallback.SelectedIndex = 2 Then
                 ViewImage(pbyImgData)
             ElseIf Me.CBCaptureCallback.SelectedIndex = 3 Or Me.CBCaptureCallback.SelectedIndex = 4 Then
-                ' nSegmentHandle and the segment and coordinate arrays are filled by segmentation
+                ' numOfSegments and the segment and coordinate arrays are filled by segmentation
                 ' and reused by the save step when index 4 is selected.
-                SegmentationImage(pbyImgData, nWidth, nHeight, m_DeviceHandle, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                SegmentationImage(pbyImgData, nWidth, nHeight, m_DeviceHandle, numOfSegments, FVSegments, xCoordinate, yCoordinate)
                 If Me.CBCaptureCallback.SelectedIndex = 4 Then
-                    SegmentationSaveImage(pbyImgData, nWidth, nHeight, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                    SegmentationSaveImage(pbyImgData, nWidth, nHeight, numOfSegments, FVSegments, xCoordinate, yCoordinate)
                 End If
             ElseIf Me.CBCaptureCallback.SelectedIndex = 5 Then
                 SequenceCheckProcess(pbyImgData, nWidth, nHeight)
@@ -481,7 +481,7 @@ Partial Public Class Form1
         Next i
 
         Dim bitmap1 As Bitmap = New Bitmap(localwidth, localheight, PixelFormat.Format8bppIndexed)
-        'update palette to grayscale pallette
+        'update palette to grayscale palette
         Dim bmData As BitmapData = bitmap1.LockBits(New Rectangle(0, 0, localwidth, localheight), ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
 
         Copy(imagedata, 0, bmData.Scan0, imagedata.Length)
@@ -489,11 +489,11 @@ Partial Public Class Form1
 
         ' A new 8bppIndexed bitmap does not have a grayscale palette. Bitmap.Palette returns a
         ' copy, so the edited palette must be assigned back to take effect.
-        Dim colorPallete As System.Drawing.Imaging.ColorPalette = bitmap1.Palette
+        Dim colorPalette As System.Drawing.Imaging.ColorPalette = bitmap1.Palette
         For grayIndex As Integer = 0 To 255
-            colorPallete.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
+            colorPalette.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
         Next grayIndex
-        bitmap1.Palette = colorPallete
+        bitmap1.Palette = colorPalette
         Me.PBViewWindow.Image = bitmap1
     End Sub
 
@@ -518,16 +518,16 @@ Partial Public Class Form1
         Next i
 
         Dim bitmap1 As Bitmap = New Bitmap(localwidth, localheight, PixelFormat.Format8bppIndexed)
-        'update palette to grayscale pallette
+        'update palette to grayscale palette
         Dim bmData As BitmapData = bitmap1.LockBits(New Rectangle(0, 0, localwidth, localheight), ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
         Copy(imagedata, 0, bmData.Scan0, imagedata.Length)
         bitmap1.UnlockBits(bmData)
 
-        Dim colorPallete As System.Drawing.Imaging.ColorPalette = bitmap1.Palette
+        Dim colorPalette As System.Drawing.Imaging.ColorPalette = bitmap1.Palette
         For grayIndex As Integer = 0 To 255
-            colorPallete.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
+            colorPalette.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
         Next grayIndex
-        bitmap1.Palette = colorPallete
+        bitmap1.Palette = colorPalette
         ' The previous frame is disposed once it is no longer shown.
         Dim previousImage As Image = Me.PBViewWindow.Image
         Me.PBViewWindow.Image = bitmap1
@@ -675,7 +675,7 @@ Partial Public Class Form1
 
         Dim xCoordinate(3) As Integer
         Dim yCoordinate(3) As Integer
-        Dim nSegmentHandle As Integer
+        Dim numOfSegments As Integer
 
         ' The 5000 is the wait passed to the SDK. On success pImageData is SDK-allocated and is
         ' released below.
@@ -692,9 +692,9 @@ Partial Public Class Form1
             ElseIf Me.CBCaptureCallback.SelectedIndex = 2 Then
                 ViewImage(pImageData)
             ElseIf Me.CBCaptureCallback.SelectedIndex = 3 Or Me.CBCaptureCallback.SelectedIndex = 4 Then
-                SegmentationImage(pImageData, nWidth, nHeight, m_DeviceHandle, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                SegmentationImage(pImageData, nWidth, nHeight, m_DeviceHandle, numOfSegments, FVSegments, xCoordinate, yCoordinate)
                 If Me.CBCaptureCallback.SelectedIndex = 4 Then
-                    SegmentationSaveImage(pImageData, nWidth, nHeight, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                    SegmentationSaveImage(pImageData, nWidth, nHeight, numOfSegments, FVSegments, xCoordinate, yCoordinate)
                 End If
             ElseIf Me.CBCaptureCallback.SelectedIndex = 5 Then
                 SequenceCheckProcess(pImageData, nWidth, nHeight)
@@ -1049,11 +1049,11 @@ Partial Public Class Form1
         Next i
         bitmap1.UnlockBits(bmData)
 
-        Dim colorPallete As System.Drawing.Imaging.ColorPalette = bitmap1.Palette
+        Dim colorPalette As System.Drawing.Imaging.ColorPalette = bitmap1.Palette
         For grayIndex As Integer = 0 To 255
-            colorPallete.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
+            colorPalette.Entries(grayIndex) = Color.FromArgb(grayIndex, grayIndex, grayIndex)
         Next grayIndex
-        bitmap1.Palette = colorPallete
+        bitmap1.Palette = colorPalette
         Return bitmap1
     End Function
 
@@ -1074,10 +1074,10 @@ Partial Public Class Form1
     End Sub
 
     '// Callback: Segment
-    '// Fills nSegmentHandle with the number of segments, FVSegments with their images (SDK-allocated)
+    '// Fills numOfSegments with the number of segments, FVSegments with their images (SDK-allocated)
     '// and the coordinates with the centre of each finger in the slap image.
 
-    Private Sub SegmentationImage(ByVal pImageData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal nDeviceHandle As Integer, ByRef nSegmentHandle As Integer, ByVal FVSegments() As IntPtr, ByVal xCoordinate() As Integer, ByVal yCoordinate() As Integer)
+    Private Sub SegmentationImage(ByVal pImageData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal nDeviceHandle As Integer, ByRef numOfSegments As Integer, ByVal FVSegments() As IntPtr, ByVal xCoordinate() As Integer, ByVal yCoordinate() As Integer)
         Dim ResultValue As Integer
         Dim i As Integer
         Dim missingFingers As Integer = 0
@@ -1099,8 +1099,8 @@ Partial Public Class Form1
             End If
         End If
 
-        nSegmentHandle = 0
-        ResultValue = RS_SDK.RS_SegmentImage(nDeviceHandle, pImageData, nWidth, nHeight, m_slapType, missingFingers, m_nCustomSegWidth, m_nCustomSegHeight, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+        numOfSegments = 0
+        ResultValue = RS_SDK.RS_SegmentImage(nDeviceHandle, pImageData, nWidth, nHeight, m_slapType, missingFingers, m_nCustomSegWidth, m_nCustomSegHeight, numOfSegments, FVSegments, xCoordinate, yCoordinate)
         If ResultValue <> 0 Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
@@ -1108,15 +1108,15 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        Dim szMessage As String = CStr(nSegmentHandle) + " finger(s) found at"
-        For i = 0 To nSegmentHandle - 1
+        Dim szMessage As String = CStr(numOfSegments) + " finger(s) found at"
+        For i = 0 To numOfSegments - 1
             szMessage = szMessage + " (" + CStr(xCoordinate(i)) + ", " + CStr(yCoordinate(i)) + ")"
         Next i
         Me.TxtBoxMSG.Text = szMessage
 
         ' Only Segment & Save uses the segment images after this; it frees them itself.
         If Me.CBCaptureCallback.SelectedIndex = RS_SEGMENT Then
-            For i = 0 To nSegmentHandle - 1
+            For i = 0 To numOfSegments - 1
                 RS_SDK.RS_FreeImageData(FVSegments(i))
             Next i
         End If
@@ -1125,20 +1125,20 @@ Partial Public Class Form1
     '// Callback: Segment & Save
     '// One file name is asked for; segment i is written as name_i.bmp.
 
-    Private Sub SegmentationSaveImage(ByVal pImageData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal nSegmentHandle As Integer, ByVal FVSegments() As IntPtr, ByVal xCoordinate() As Integer, ByVal yCoordinate() As Integer)
+    Private Sub SegmentationSaveImage(ByVal pImageData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal numOfSegments As Integer, ByVal FVSegments() As IntPtr, ByVal xCoordinate() As Integer, ByVal yCoordinate() As Integer)
         Dim i As Integer
-        If nSegmentHandle = 0 Then Exit Sub
+        If numOfSegments = 0 Then Exit Sub
 
         fileDialog.Filter = "Bitmap files (*.bmp)|*.bmp"
         If fileDialog.ShowDialog() = DialogResult.OK Then
             Dim baseName As String = IO.Path.ChangeExtension(fileDialog.FileName, Nothing)
-            For i = 0 To nSegmentHandle - 1
+            For i = 0 To numOfSegments - 1
                 GrayBitmap(FVSegments(i), m_nCustomSegWidth, m_nCustomSegHeight).Save(baseName + "_" + CStr(i + 1) + ".bmp", ImageFormat.Bmp)
             Next i
-            Me.TxtBoxMSG.Text = CStr(nSegmentHandle) + " segment(s) are saved as " + baseName + "_N.bmp"
+            Me.TxtBoxMSG.Text = CStr(numOfSegments) + " segment(s) are saved as " + baseName + "_N.bmp"
         End If
 
-        For i = 0 To nSegmentHandle - 1
+        For i = 0 To numOfSegments - 1
             RS_SDK.RS_FreeImageData(FVSegments(i))
         Next i
     End Sub
@@ -1165,10 +1165,10 @@ Partial Public Class Form1
         m_nSeqCheckTargetHeights(m_numOfTargets) = nHeight
         m_nSeqCheckTargetSlapTypes(m_numOfTargets) = m_slapType
         m_numOfTargets = m_numOfTargets + 1
-        m_numOfTargerFingers = m_numOfTargerFingers + m_fingerCount
+        m_numOfTargetFingers = m_numOfTargetFingers + m_fingerCount
 
         Me.SeqCheckListBox.Items.Add("Target " + CStr(m_numOfTargets) + " (" + CStr(m_fingerCount) + " finger)", True)
-        Me.TxtBoxMSG.Text = "Target " + CStr(m_numOfTargets) + " is stored, " + CStr(m_numOfTargerFingers) + " target finger(s) in all"
+        Me.TxtBoxMSG.Text = "Target " + CStr(m_numOfTargets) + " is stored, " + CStr(m_numOfTargetFingers) + " target finger(s) in all"
     End Sub
 
     ''' <summary>
@@ -1206,7 +1206,7 @@ Partial Public Class Form1
         ' Choosing Sequence Check starts a new check with no targets stored.
         If Me.CBCaptureCallback.SelectedIndex <> RS_SEQCHECK Then Exit Sub
         m_numOfTargets = 0
-        m_numOfTargerFingers = 0
+        m_numOfTargetFingers = 0
         Me.SeqCheckListBox.Items.Clear()
     End Sub
 
@@ -1241,7 +1241,7 @@ Partial Public Class Form1
         Dim FVSegments(3) As IntPtr
         Dim xCoordinate(3) As Integer
         Dim yCoordinate(3) As Integer
-        Dim nSegmentHandle As Integer
+        Dim numOfSegments As Integer
 
         If captureResult = 0 Or captureResult = 134 Then
             Me.TxtBoxMSG.Text = "An image is captured successfully"
@@ -1252,9 +1252,9 @@ Partial Public Class Form1
                 Case RS_ENLARGE
                     ViewImage(autoCapturedImageData)
                 Case RS_SEGMENT, RS_SEGMENTSAVE
-                    SegmentationImage(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight, m_DeviceHandle, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                    SegmentationImage(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight, m_DeviceHandle, numOfSegments, FVSegments, xCoordinate, yCoordinate)
                     If Me.CBCaptureCallback.SelectedIndex = RS_SEGMENTSAVE Then
-                        SegmentationSaveImage(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight, nSegmentHandle, FVSegments, xCoordinate, yCoordinate)
+                        SegmentationSaveImage(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight, numOfSegments, FVSegments, xCoordinate, yCoordinate)
                     End If
                 Case RS_SEQCHECK
                     SequenceCheckProcess(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight)

@@ -35,7 +35,7 @@ Partial Public Class Form1
         m_captureMode = 0
         m_slapType = 6
         m_fingerCount = 0
-        m_numOfTargerFingers = 0
+        m_numOfTargetFingers = 0
         ' An upper bound of 4 gives five elements, indices 0 to 4. All four target arrays are
         ' created with the same bound; keep them equal if one is resized.
         m_pSeqCheckTargetImages = New Byte(4)() {}

@@ -247,7 +247,7 @@ Partial Public Class Form1
         ElseIf OverlayType.SelectedIndex = 3 Then
             ' This handle stays local, so m_overlayHandle keeps the handle of the last text, cross
             ' or line overlay.
-            Dim line As Int32 = -1
+            Dim quadrangleHandle As Int32 = -1
             Dim overlayInfo As New RS_SDK.RSOverlayQuadrangle
             Dim tempPT As New RS_SDK.RSPoint
             overlayInfo.width = 5
@@ -272,7 +272,7 @@ Partial Public Class Form1
                 End If
             Next
 
-            nRet = RS_SDK.RS_AddOverlayQuadrangle(m_DeviceHandle, overlayInfo, line)
+            nRet = RS_SDK.RS_AddOverlayQuadrangle(m_DeviceHandle, overlayInfo, quadrangleHandle)
             If nRet <> ERR_SUCCESS Then
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)
@@ -280,7 +280,7 @@ Partial Public Class Form1
                 Return
             End If
 
-            nRet = RS_SDK.RS_ShowOverlay(line, &H1)
+            nRet = RS_SDK.RS_ShowOverlay(quadrangleHandle, &H1)
             If nRet <> ERR_SUCCESS Then
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)

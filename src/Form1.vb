@@ -295,7 +295,7 @@ Partial Public Class Form1
     Private m_fingerCount As Integer
 
     '' Following variables are used for seq checking...
-    Private m_numOfTargerFingers As Integer
+    Private m_numOfTargetFingers As Integer
     ''' <summary>
     ''' Number of entries in the four arrays below. Keep it no larger than their length when they
     ''' are resized, since a larger count indexes past their ends.
