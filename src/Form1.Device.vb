@@ -33,9 +33,6 @@ Partial Public Class Form1
         CBKey.SelectedIndex = 0
         CBKeyCallBack.SelectedIndex = 0
 
-        CBKey.SelectedIndex = 0
-        CBKeyCallBack.SelectedIndex = 0
-
         CBModeLED.SelectedIndex = 0
 
         CBFingerLEDIdx.SelectedIndex = 0
@@ -88,11 +85,10 @@ Partial Public Class Form1
         ' buffer has 1025 entries because a VB array bound is inclusive, and the loop covers all
         ' of them. It stops at the first zero byte.
         Dim i As Integer
-        Dim ResultValue As Integer
         errorMsg = ""
         Dim array(1024) As Byte
 
-        ResultValue = RS_SDK.RS_GetErrStringChar(errorCode, array)
+        RS_SDK.RS_GetErrStringChar(errorCode, array)
 
         For i = 0 To 1024
             errorMsg = errorMsg + Convert.ToChar(array(i))
@@ -114,11 +110,10 @@ Partial Public Class Form1
         ' Same conversion as RS_GetErrString, but for capture status codes; these feed the
         ' guidance label during advanced preview.
         Dim i As Integer
-        Dim ResultValue As Integer
         statusMsg = ""
         Dim array(1024) As Byte
 
-        ResultValue = RS_SDK.RS_GetCaptureStatusStringChar(statusCode, array)
+        RS_SDK.RS_GetCaptureStatusStringChar(statusCode, array)
 
         For i = 0 To 1024
             statusMsg = statusMsg + Convert.ToChar(array(i))
@@ -463,16 +458,14 @@ Partial Public Class Form1
         Dim localwidth As Integer
 
         localwidth = nWidth
-        Dim localheight As Integer
-        localheight = nHeight
 
         'DIB has a restriction that the rows of image data must align on 4 bytes
         If localwidth Mod 4 <> 0 Then
             localwidth = localwidth - (localwidth Mod 4)
         End If
 
-        Dim imagedata(localwidth * localheight - 1) As Byte
-        For i As Integer = 0 To localheight - 1
+        Dim imagedata(localwidth * nHeight - 1) As Byte
+        For i As Integer = 0 To nHeight - 1
             For j As Integer = 0 To localwidth - 1
                 ' The source is read using the original nWidth as the row stride, and the target
                 ' uses the rounded width.
@@ -480,9 +473,9 @@ Partial Public Class Form1
             Next j
         Next i
 
-        Dim bitmap1 As Bitmap = New Bitmap(localwidth, localheight, PixelFormat.Format8bppIndexed)
+        Dim bitmap1 As Bitmap = New Bitmap(localwidth, nHeight, PixelFormat.Format8bppIndexed)
         'update palette to grayscale palette
-        Dim bmData As BitmapData = bitmap1.LockBits(New Rectangle(0, 0, localwidth, localheight), ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
+        Dim bmData As BitmapData = bitmap1.LockBits(New Rectangle(0, 0, localwidth, nHeight), ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
 
         Copy(imagedata, 0, bmData.Scan0, imagedata.Length)
         bitmap1.UnlockBits(bmData)
@@ -502,24 +495,22 @@ Partial Public Class Form1
 
         Dim localwidth As Integer
         localwidth = nWidth
-        Dim localheight As Integer
-        localheight = nHeight
 
         'DIB has a restriction that the rows of image data must align on 4 bytes
         If localwidth Mod 4 <> 0 Then
             localwidth = localwidth - (localwidth Mod 4)
         End If
 
-        Dim imagedata(localwidth * localheight - 1) As Byte
-        For i As Integer = 0 To localheight - 1
+        Dim imagedata(localwidth * nHeight - 1) As Byte
+        For i As Integer = 0 To nHeight - 1
             For j As Integer = 0 To localwidth - 1
                 imagedata(i * localwidth + j) = pbyImgData(i * nWidth + j)
             Next j
         Next i
 
-        Dim bitmap1 As Bitmap = New Bitmap(localwidth, localheight, PixelFormat.Format8bppIndexed)
+        Dim bitmap1 As Bitmap = New Bitmap(localwidth, nHeight, PixelFormat.Format8bppIndexed)
         'update palette to grayscale palette
-        Dim bmData As BitmapData = bitmap1.LockBits(New Rectangle(0, 0, localwidth, localheight), ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
+        Dim bmData As BitmapData = bitmap1.LockBits(New Rectangle(0, 0, localwidth, nHeight), ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
         Copy(imagedata, 0, bmData.Scan0, imagedata.Length)
         bitmap1.UnlockBits(bmData)
 
@@ -542,8 +533,7 @@ Partial Public Class Form1
     Private Sub RawCaptureCallback(ByVal nDeviceHandle As Integer, ByVal nErrorCode As Integer, ByVal pbyImgData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer)
         ' Marshals to the UI thread. Control.Invoke waits for RawCaptureCallbackInt to return, so
         ' pbyImgData is used only while this callback is still running.
-        Dim localCallBack As New RSRawCaptureCallbackInt(AddressOf RawCaptureCallbackInt)
-        Me.Invoke(localCallBack, nDeviceHandle, nErrorCode, pbyImgData, nWidth, nHeight)
+        Me.Invoke(New RSRawCaptureCallbackInt(AddressOf RawCaptureCallbackInt), nDeviceHandle, nErrorCode, pbyImgData, nWidth, nHeight)
     End Sub
 
     Private Sub PreviewDataCallback(ByVal nDeviceHandle As Integer, ByVal nErrorCode As Integer, ByVal pbyImgData As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer)
@@ -554,10 +544,6 @@ Partial Public Class Form1
         ' The array gets nWidth*nHeight+1 entries because the VB bound is inclusive; only the
         ' first nWidth*nHeight bytes are copied.
         Dim previewData(nWidth * nHeight) As Byte
-        Dim localwidth As Integer
-        localwidth = nWidth
-        Dim localheight As Integer
-        localheight = nHeight
 
         ' The native buffer is copied into managed memory on the calling thread, so the UI-thread
         ' handler never reads the native pointer.
@@ -572,9 +558,8 @@ Partial Public Class Form1
                                         PBViewWindow.Invalidate()
                                     End Sub))
 
-        Dim localPreviewCallBack As New RSRawPreviewCallback(AddressOf PreviewCallbackInt)
         ' Invoke blocks this thread until the bitmap has been built on the UI thread.
-        Me.Invoke(localPreviewCallBack, nDeviceHandle, nErrorCode, previewData, localwidth, localheight)
+        Me.Invoke(New RSRawPreviewCallback(AddressOf PreviewCallbackInt), nDeviceHandle, nErrorCode, previewData, nWidth, nHeight)
 
     End Sub
 
@@ -583,17 +568,12 @@ Partial Public Class Form1
             Return
         End If
         Dim previewData(nWidth * nHeight) As Byte
-        Dim localwidth As Integer
-        localwidth = nWidth
-        Dim localheight As Integer
-        localheight = nHeight
 
         ' Same copy-then-marshal pattern as PreviewDataCallback; quality and status travel with
         ' the frame.
         Copy(pbyImgData, previewData, 0, nWidth * nHeight)
 
-        Dim localAdvPreviewCallBack As New RSRawAdvPreviewCallback(AddressOf AdvPreviewCallbackInt)
-        Me.Invoke(localAdvPreviewCallBack, nDeviceHandle, nErrorCode, previewData, localwidth, localheight, nQuality, nStatus)
+        Me.Invoke(New RSRawAdvPreviewCallback(AddressOf AdvPreviewCallbackInt), nDeviceHandle, nErrorCode, previewData, nWidth, nHeight, nQuality, nStatus)
 
     End Sub
 
@@ -936,9 +916,6 @@ Partial Public Class Form1
         ResultValue = RS_SDK.RS_SetPostProcessingEx(m_DeviceHandle, postContrast, postNoise, postReductionLevel)
 
         ' A post-processing error is not shown here; btnWriteCaptureOptions_Click reports it.
-        If ResultValue <> 0 Then
-            Return ResultValue
-        End If
         Return ResultValue
     End Function
 
@@ -972,8 +949,7 @@ Partial Public Class Form1
     Private Sub KeyCallback(ByVal nDeviceHandle As Integer, ByVal KeyCode As UInt32)
         ' Keypad events arrive from the SDK; Invoke runs the handler on the UI thread and waits
         ' for it.
-        Dim localKeyCallback As New RSKeypadCallbackInt(AddressOf KeyCallbackInt)
-        Me.Invoke(localKeyCallback, KeyCode)
+        Me.Invoke(New RSKeypadCallbackInt(AddressOf KeyCallbackInt), KeyCode)
     End Sub
 
     Private Sub btnKeyActivate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKeyActivate.Click
@@ -986,31 +962,22 @@ Partial Public Class Form1
         Select Case keyActivateIdx
             Case 0
                 keypadMask = 0
-                Exit Select
             Case 1
                 keypadMask = 32
-                Exit Select
             Case 2
                 keypadMask = 64
-                Exit Select
             Case 3
                 keypadMask = 4
-                Exit Select
             Case 4
                 keypadMask = 5
-                Exit Select
             Case 5
                 keypadMask = 1
-                Exit Select
             Case 6
                 keypadMask = 2
-                Exit Select
             Case 7
                 keypadMask = 128
-                Exit Select
             Case 8
                 keypadMask = 255
-                Exit Select
         End Select
         ' Active keys are set before the callback is registered. If this fails, no callback is
         ' registered.

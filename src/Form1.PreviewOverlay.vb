@@ -58,7 +58,6 @@ Partial Public Class Form1
         Dim bytesText2(128) As Byte    '128 char
         Dim countOverlayChar As Integer
         countOverlayChar = Math.Min(m_Text.Text.Length, 127)
-        ReDim bytesTxt(m_Text.Text.Length)
         ' ASCII gives one byte per char, and any non-ASCII char becomes "?", so the byte count
         ' equals Text.Length.
         bytesTxt = System.Text.Encoding.ASCII.GetBytes(m_Text.Text)
@@ -73,9 +72,7 @@ Partial Public Class Form1
         ' here, one ASCII byte per char.
         Dim myFont As New Font("System", overlayInfo.fontSize)
 
-        Dim fontSiz As Int32 = System.Convert.ToInt32(myFont.Size)
         Dim fontNameLen As Int32 = myFont.Name.Length
-        Dim fontStr As String = myFont.Name
         Dim abByte(32) As Byte
         Buffer.BlockCopy(System.Text.Encoding.ASCII.GetBytes(myFont.Name), 0, abByte, 0, fontNameLen)
         overlayInfo.fontName = abByte
@@ -145,7 +142,6 @@ Partial Public Class Form1
             Dim bytesText2(128) As Byte    '128 char
             Dim countOverlayChar As Integer
             countOverlayChar = str.Length
-            ReDim bytesTxt(m_Text.Text.Length)
             bytesTxt = System.Text.Encoding.ASCII.GetBytes(str)
 
             For i = 0 To countOverlayChar - 1
@@ -156,9 +152,7 @@ Partial Public Class Form1
 
             Dim myFont As New Font("System", overlayInfo.fontSize)
 
-            Dim fontSiz As Int32 = System.Convert.ToInt32(myFont.Size)
             Dim fontNameLen As Int32 = myFont.Name.Length
-            Dim fontStr As String = myFont.Name
             Dim abByte(32) As Byte
             Buffer.BlockCopy(System.Text.Encoding.ASCII.GetBytes(myFont.Name), 0, abByte, 0, fontNameLen)
             overlayInfo.fontName = abByte
@@ -249,7 +243,6 @@ Partial Public Class Form1
             ' or line overlay.
             Dim quadrangleHandle As Int32 = -1
             Dim overlayInfo As New RS_SDK.RSOverlayQuadrangle
-            Dim tempPT As New RS_SDK.RSPoint
             overlayInfo.width = 5
             ' ReDim to 3 gives four corners, clockwise from top left. RECT right and bottom lie
             ' one past the last pixel, hence the -1. A 400 x 300 box gives (0,0), (399,0),
