@@ -60,7 +60,7 @@ Partial Public Class Form1
         ' for every device afterwards either way.
         If m_PreviewStopped <> True Then
             ResultValue = RS_SDK.RS_StopViewWindow(m_DeviceHandle)
-            If ResultValue <> 0 Then
+            If ResultValue <> ERR_SUCCESS Then
                 Dim ErrorString As String = ""
                 RS_GetErrString(ResultValue, ErrorString)
                 Me.TxtBoxMSG.Text = ErrorString
@@ -132,7 +132,7 @@ Partial Public Class Form1
         'add path for files you want to load on SDK init
         ResultValue = RS_SDK.RS_InitSDK(filePath, 0, deviceCount)
 
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -164,7 +164,7 @@ Partial Public Class Form1
         Dim i As Integer
         DeviceIndex = CBDeviceIndex.SelectedIndex
         ResultValue = RS_SDK.RS_InitDevice(DeviceIndex, m_DeviceHandle)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -176,14 +176,14 @@ Partial Public Class Form1
         For i = 0 To 2
             ResultValue = RS_SDK.RS_GetDeviceInfo(m_DeviceHandle, m_DeviceInfo)
 
-            If ResultValue = 0 Then
+            If ResultValue = ERR_SUCCESS Then
                 Exit For
             End If
 
             RS_SDK.Sleep(100)
         Next
 
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -200,7 +200,7 @@ Partial Public Class Form1
 
         ResultValue = RS_SDK.RS_GetSDKInfo(m_SDKInfo)
 
-        If ResultValue = 0 Then
+        If ResultValue = ERR_SUCCESS Then
             Me.TxtBoxSDKVersion.Text = System.Text.Encoding.ASCII.GetString(m_SDKInfo.version)
             TxtBoxSDKBuildData.Text = System.Text.Encoding.ASCII.GetString(m_SDKInfo.buildDate)
         End If
@@ -231,7 +231,7 @@ Partial Public Class Form1
         ' buttons keep their state so the user can retry.
         If m_PreviewStopped = False Then
             ResultValue = RS_SDK.RS_StopViewWindow(m_DeviceHandle)
-            If ResultValue <> 0 Then
+            If ResultValue <> ERR_SUCCESS Then
                 Dim ErrorString As String = ""
                 RS_GetErrString(ResultValue, ErrorString)
                 TxtBoxMSG.Text = ErrorString
@@ -239,7 +239,7 @@ Partial Public Class Form1
         End If
 
         ResultValue = RS_SDK.RS_ExitDevice(m_DeviceHandle)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             TxtBoxMSG.Text = ErrorString
@@ -335,7 +335,7 @@ Partial Public Class Form1
         End If
         ' If the mode could not be set, every capture button is disabled so capture cannot start
         ' in a stale mode.
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             'Device may be pulled off
 
             ErrorString = ""
@@ -385,7 +385,7 @@ Partial Public Class Form1
         'Set capture mode successfully, now try to get image size
         ResultValue = RS_SDK.RS_GetImageSize(m_DeviceHandle, m_ImageWidth, m_ImageHeight)
 
-        If ResultValue = 0 Then
+        If ResultValue = ERR_SUCCESS Then
             Me.TxtBoxImageInfo.Text = CStr(m_ImageWidth) + " x " + CStr(m_ImageHeight)
         End If
 
@@ -414,10 +414,10 @@ Partial Public Class Form1
         Dim numOfSegments As Integer
 
         ' Code 134 is handled as a success, the same as 0, matching the manual-trigger path.
-        If nErrorCode <> 0 And nErrorCode <> 134 Then
+        If nErrorCode <> ERR_SUCCESS And nErrorCode <> 134 Then
             Dim ErrorString As String = ""
             RS_GetErrString(nErrorCode, ErrorString)
-            If ResultValue = 0 Then
+            If ResultValue = ERR_SUCCESS Then
 
 
                 Me.TxtBoxMSG.Text = ErrorString
@@ -429,18 +429,18 @@ Partial Public Class Form1
             ' Runs for every successful capture before the callback-mode dispatch. Dispatch: 1
             ' saves, 2 views, 3 segments, 4 segments then saves, and 5 runs the sequence check.
             SaveSeqCheckTargetProcess(pbyImgData, nWidth, nHeight)
-            If Me.CBCaptureCallback.SelectedIndex = 1 Then
+            If Me.CBCaptureCallback.SelectedIndex = RS_SAVE Then
                 SaveImage(pbyImgData)
-            ElseIf Me.CBCaptureCallback.SelectedIndex = 2 Then
+            ElseIf Me.CBCaptureCallback.SelectedIndex = RS_ENLARGE Then
                 ViewImage(pbyImgData)
-            ElseIf Me.CBCaptureCallback.SelectedIndex = 3 Or Me.CBCaptureCallback.SelectedIndex = 4 Then
+            ElseIf Me.CBCaptureCallback.SelectedIndex = RS_SEGMENT Or Me.CBCaptureCallback.SelectedIndex = RS_SEGMENTSAVE Then
                 ' numOfSegments and the segment and coordinate arrays are filled by segmentation
                 ' and reused by the save step when index 4 is selected.
                 SegmentationImage(pbyImgData, nWidth, nHeight, m_DeviceHandle, numOfSegments, FVSegments, xCoordinate, yCoordinate)
-                If Me.CBCaptureCallback.SelectedIndex = 4 Then
+                If Me.CBCaptureCallback.SelectedIndex = RS_SEGMENTSAVE Then
                     SegmentationSaveImage(pbyImgData, nWidth, nHeight, numOfSegments, FVSegments, xCoordinate, yCoordinate)
                 End If
-            ElseIf Me.CBCaptureCallback.SelectedIndex = 5 Then
+            ElseIf Me.CBCaptureCallback.SelectedIndex = RS_SEQCHECK Then
                 SequenceCheckProcess(pbyImgData, nWidth, nHeight)
             End If
             ' Capture ends after one image, so the controls return to the idle state.
@@ -606,7 +606,7 @@ Partial Public Class Form1
         If Me.CBAutoCapture.Checked Then RS_SDK.RS_RegisterCaptureDataCallback(m_DeviceHandle, captureCallback)
 
         ResultValue = RS_SDK.RS_StartCapture(m_DeviceHandle, Me.CBAutoCapture.Checked, 0)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             'Start capture failed
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
@@ -630,7 +630,7 @@ Partial Public Class Form1
     Private Sub BtnStopCapture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStopCapture.Click
         Dim ResultValue As Integer
         ResultValue = RS_SDK.RS_AbortCapture(m_DeviceHandle)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             'Abort failed
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
@@ -662,21 +662,21 @@ Partial Public Class Form1
         ResultValue = RS_SDK.RS_TakeCurrentImageData(Me.m_DeviceHandle, 5000, pImageData, nWidth, nHeight)
 
         ' 134 is treated as a success, as in RawCaptureCallbackInt.
-        If ResultValue = 0 Or ResultValue = 134 Then
+        If ResultValue = ERR_SUCCESS Or ResultValue = 134 Then
             'Capture is successful
 
             Me.TxtBoxMSG.Text = "An image is captured successfully"
             SaveSeqCheckTargetProcess(pImageData, nWidth, nHeight)
-            If Me.CBCaptureCallback.SelectedIndex = 1 Then
+            If Me.CBCaptureCallback.SelectedIndex = RS_SAVE Then
                 SaveImage(pImageData)
-            ElseIf Me.CBCaptureCallback.SelectedIndex = 2 Then
+            ElseIf Me.CBCaptureCallback.SelectedIndex = RS_ENLARGE Then
                 ViewImage(pImageData)
-            ElseIf Me.CBCaptureCallback.SelectedIndex = 3 Or Me.CBCaptureCallback.SelectedIndex = 4 Then
+            ElseIf Me.CBCaptureCallback.SelectedIndex = RS_SEGMENT Or Me.CBCaptureCallback.SelectedIndex = RS_SEGMENTSAVE Then
                 SegmentationImage(pImageData, nWidth, nHeight, m_DeviceHandle, numOfSegments, FVSegments, xCoordinate, yCoordinate)
-                If Me.CBCaptureCallback.SelectedIndex = 4 Then
+                If Me.CBCaptureCallback.SelectedIndex = RS_SEGMENTSAVE Then
                     SegmentationSaveImage(pImageData, nWidth, nHeight, numOfSegments, FVSegments, xCoordinate, yCoordinate)
                 End If
-            ElseIf Me.CBCaptureCallback.SelectedIndex = 5 Then
+            ElseIf Me.CBCaptureCallback.SelectedIndex = RS_SEQCHECK Then
                 SequenceCheckProcess(pImageData, nWidth, nHeight)
             End If
             ' The image is freed only after every processing step has used the pointer. The error
@@ -704,7 +704,7 @@ Partial Public Class Form1
         Dim profile As Integer
 
         ResultValue = RS_SDK.RS_GetRollFingerOption(m_DeviceHandle, direction, timeout, profile)
-        If ResultValue = 0 Then
+        If ResultValue = ERR_SUCCESS Then
             CBRollCaptureOptionsProfile.SelectedIndex = profile - 1
             Me.CBRollCaptureOptionsDirection.SelectedIndex = direction
             TxtBoxRollTimeout.Text = timeout
@@ -720,7 +720,7 @@ Partial Public Class Form1
         Dim ResultValue As Integer
 
         ResultValue = GetRollFingerOption()
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -745,7 +745,7 @@ Partial Public Class Form1
         End If
 
         ResultValue = RS_SDK.RS_SetRollFingerOption(m_DeviceHandle, direction, timeout, profile)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -758,7 +758,7 @@ Partial Public Class Form1
         Dim ResultValue As Integer
 
         ResultValue = SetRollFingerOption()
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -780,7 +780,7 @@ Partial Public Class Form1
 
         ResultValue = RS_SDK.RS_GetCaptureMode(m_DeviceHandle, captureMode, autoCaptureOption)
 
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -795,7 +795,7 @@ Partial Public Class Form1
         ResultValue = RS_SDK.RS_GetAutomaticCalibrate(m_DeviceHandle, autoCal)
 
 
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -808,7 +808,7 @@ Partial Public Class Form1
 
         'check ret value and report in the txtBoxMsg
 
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -819,7 +819,7 @@ Partial Public Class Form1
 
         ResultValue = RS_SDK.RS_GetPostProcessingEx(m_DeviceHandle, postContrast, postNoise, postReductionLevel)
 
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -837,7 +837,7 @@ Partial Public Class Form1
         Dim ResultValue As Integer
 
         ResultValue = GetCaptureOptions()
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -870,7 +870,7 @@ Partial Public Class Form1
         ResultValue = RS_SDK.RS_GetCaptureMode(m_DeviceHandle, captureMode, autoCaptureOption)
 
         'Report error in the txtBoxMsg
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -880,7 +880,7 @@ Partial Public Class Form1
         autoCaptureOption = CBAutoCaptureOption.SelectedIndex
 
         ResultValue = RS_SDK.RS_SetCaptureMode(m_DeviceHandle, captureMode, autoCaptureOption, True)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Return ResultValue
         End If
 
@@ -888,7 +888,7 @@ Partial Public Class Form1
         ' the next runs.
         autoCal = CKBAutoCalibration.Checked
         ResultValue = RS_SDK.RS_SetAutomaticCalibrate(m_DeviceHandle, autoCal)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -898,7 +898,7 @@ Partial Public Class Form1
         autoCal = CKBAdContrastEnhance.Checked
         ResultValue = RS_SDK.RS_SetAdvancedContrastEnhancement(m_DeviceHandle, autoCal)
 
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -923,7 +923,7 @@ Partial Public Class Form1
         Dim ResultValue As Integer
         ResultValue = SetCaptureOptions()
 
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -982,7 +982,7 @@ Partial Public Class Form1
         ' Active keys are set before the callback is registered. If this fails, no callback is
         ' registered.
         Dim resVal As Integer = RS_SDK.RS_SetActiveKey(m_DeviceHandle, keypadMask)
-        If resVal <> 0 Then
+        If resVal <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(resVal, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -990,7 +990,7 @@ Partial Public Class Form1
         End If
 
         resVal = RS_SDK.RS_RegisterKeypadCallback(m_DeviceHandle, keyActivateCallback)
-        If resVal <> 0 Then
+        If resVal <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(resVal, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1068,7 +1068,7 @@ Partial Public Class Form1
 
         numOfSegments = 0
         ResultValue = RS_SDK.RS_SegmentImage(nDeviceHandle, pImageData, nWidth, nHeight, m_slapType, missingFingers, m_nCustomSegWidth, m_nCustomSegHeight, numOfSegments, FVSegments, xCoordinate, yCoordinate)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1160,7 +1160,7 @@ Partial Public Class Form1
         Next i
 
         ResultValue = RS_SDK.RS_SequenceCheck(m_DeviceHandle, pImageData, nWidth, nHeight, m_slapType, targetWidths.Count, targetImages.ToArray(), targetWidths.ToArray(), targetHeights.ToArray(), targetSlapTypes.ToArray())
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1210,7 +1210,7 @@ Partial Public Class Form1
         Dim yCoordinate(3) As Integer
         Dim numOfSegments As Integer
 
-        If captureResult = 0 Or captureResult = 134 Then
+        If captureResult = ERR_SUCCESS Or captureResult = 134 Then
             Me.TxtBoxMSG.Text = "An image is captured successfully"
             SaveSeqCheckTargetProcess(autoCapturedImageData, autoCapturedImageWidth, autoCapturedImageHeight)
             Select Case Me.CBCaptureCallback.SelectedIndex
@@ -1244,7 +1244,7 @@ Partial Public Class Form1
     Private Sub ReadLFDLevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadLFDLevel.Click
         Dim level As Integer
         Dim ResultValue As Integer = RS_SDK.RS_GetLFDLevel(m_DeviceHandle, level)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1255,7 +1255,7 @@ Partial Public Class Form1
 
     Private Sub WriteLFDLevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteLFDLevel.Click
         Dim ResultValue As Integer = RS_SDK.RS_SetLFDLevel(m_DeviceHandle, SelectLFDLevel.SelectedIndex)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1266,7 +1266,7 @@ Partial Public Class Form1
 
     Private Sub Calibration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Calibration.Click
         Dim ResultValue As Integer = RS_SDK.RS_Calibrate(m_DeviceHandle)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1279,7 +1279,7 @@ Partial Public Class Form1
 
     Private Sub SelfTests_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelfTests.Click
         Dim ResultValue As Integer = RS_SDK.RS_SelfTest(m_DeviceHandle, SelfTestType.SelectedIndex)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1293,7 +1293,7 @@ Partial Public Class Form1
     Private Sub btnReadKey_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadKey.Click
         Dim keyStatus As UInt32
         Dim ResultValue As Integer = RS_SDK.RS_GetKeyStatus(m_DeviceHandle, keyStatus)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1306,7 +1306,7 @@ Partial Public Class Form1
 
     Private Sub btnEmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmit.Click
         Dim ResultValue As Integer = RS_SDK.RS_Beep(m_DeviceHandle, CBBeep.SelectedIndex)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1317,7 +1317,7 @@ Partial Public Class Form1
 
     Private Sub btnModeLED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModeLEDOn.Click, btnModeLEDOff.Click
         Dim ResultValue As Integer = RS_SDK.RS_SetModeLED(m_DeviceHandle, CBModeLED.SelectedIndex, sender Is btnModeLEDOn)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1326,7 +1326,7 @@ Partial Public Class Form1
 
     Private Sub btnFingerLED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFingerLEDOn.Click, btnFingerLEDOff.Click
         Dim ResultValue As Integer = RS_SDK.RS_SetFingerLED(m_DeviceHandle, CBFingerLEDIdx.SelectedIndex, CBFingerLEDColor.SelectedIndex, sender Is btnFingerLEDOn)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1335,7 +1335,7 @@ Partial Public Class Form1
 
     Private Sub btnStatusLED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStatusLEDOn.Click, btnStatusLEDOff.Click
         Dim ResultValue As Integer = RS_SDK.RS_SetStatusLED(m_DeviceHandle, CBStatusLED.SelectedIndex, sender Is btnStatusLEDOn)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1350,7 +1350,7 @@ Partial Public Class Form1
 
         Dim waveData() As Byte = IO.File.ReadAllBytes(OpenFileDialog1.FileName)
         Dim ResultValue As Integer = RS_SDK.RS_PlayWave(m_DeviceHandle, waveData, waveData.Length)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString
@@ -1361,7 +1361,7 @@ Partial Public Class Form1
 
     Private Sub btnIOResetLCD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIOResetLCD.Click
         Dim ResultValue As Integer = RS_SDK.RS_ResetLCD(m_DeviceHandle)
-        If ResultValue <> 0 Then
+        If ResultValue <> ERR_SUCCESS Then
             Dim ErrorString As String = ""
             RS_GetErrString(ResultValue, ErrorString)
             Me.TxtBoxMSG.Text = ErrorString

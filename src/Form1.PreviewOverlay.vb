@@ -88,7 +88,7 @@ Partial Public Class Form1
             Return
         End If
 
-        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, True)
         If nRet <> ERR_SUCCESS Then
             Dim errStr As String = ""
             RS_GetErrString(nRet, errStr)
@@ -118,7 +118,7 @@ Partial Public Class Form1
     ''' nothing. Shapes are placed from the preview box's client rectangle.
     ''' </summary>
     Private Sub OverlayDraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OverlayDraw.Click
-        Dim nRet As Int32 = 0
+        Dim nRet As Int32 = ERR_SUCCESS
         Dim rt As RS_SDK.RECT = New RS_SDK.RECT
         RS_SDK.GetClientRect(PBViewWindow.Handle, rt)
 
@@ -166,7 +166,7 @@ Partial Public Class Form1
                 Return
             End If
 
-            nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+            nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, True)
             If nRet <> ERR_SUCCESS Then
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)
@@ -200,7 +200,7 @@ Partial Public Class Form1
                 Return
             End If
 
-            nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+            nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, True)
             If nRet <> ERR_SUCCESS Then
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)
@@ -232,7 +232,7 @@ Partial Public Class Form1
                 Return
             End If
 
-            nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+            nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, True)
             If nRet <> ERR_SUCCESS Then
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)
@@ -273,7 +273,7 @@ Partial Public Class Form1
                 Return
             End If
 
-            nRet = RS_SDK.RS_ShowOverlay(quadrangleHandle, &H1)
+            nRet = RS_SDK.RS_ShowOverlay(quadrangleHandle, True)
             If nRet <> ERR_SUCCESS Then
                 Dim errStr As String = ""
                 RS_GetErrString(nRet, errStr)
@@ -286,7 +286,7 @@ Partial Public Class Form1
 
 
     Private Sub selMinFingerCount_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles selMinFingerCount.SelectedIndexChanged
-        Dim nRet As Integer = 0
+        Dim nRet As Integer = ERR_SUCCESS
         ' Index 0 maps to 4 fingers and index 3 to 1, so the list runs from the highest count
         ' down.
         m_minCount = 4 - selMinFingerCount.SelectedIndex
@@ -330,7 +330,7 @@ Partial Public Class Form1
     ''' Switches the device to m_previewMode and reports any SDK error in TxtBoxMSG.
     ''' </summary>
     Private Sub SetPreview()
-        Dim nRet As Int32 = 0
+        Dim nRet As Int32 = ERR_SUCCESS
         Select Case m_previewMode
             Case PrevMode.directDraw
 
@@ -444,7 +444,7 @@ Partial Public Class Form1
             Return
         End If
 
-        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, True)
         If nRet <> ERR_SUCCESS Then
             Dim errStr As String = ""
             RS_GetErrString(nRet, errStr)
@@ -486,7 +486,7 @@ Partial Public Class Form1
             Return
         End If
 
-        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, True)
         If nRet <> ERR_SUCCESS Then
             Dim errStr As String = ""
             RS_GetErrString(nRet, errStr)
@@ -533,7 +533,7 @@ Partial Public Class Form1
             Return
         End If
 
-        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, &H1)
+        nRet = RS_SDK.RS_ShowOverlay(m_overlayHandle, True)
         If nRet <> ERR_SUCCESS Then
             Dim errStr As String = ""
             RS_GetErrString(nRet, errStr)
