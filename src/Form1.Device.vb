@@ -225,7 +225,7 @@ Partial Public Class Form1
 
     Private Sub BtnExitDevice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExitDevice.Click
 
-        Dim ResultValue As Long
+        Dim ResultValue As Integer
 
         ' The preview is stopped before the handle is released. If RS_ExitDevice fails, the
         ' buttons keep their state so the user can retry.
