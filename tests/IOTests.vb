@@ -107,7 +107,7 @@ Public Class IOTests
     End Sub
 
     <Fact>
-    Public Sub EachIOJobBeforeInitDeviceShowsTheError()
+    Public Sub EachIOButtonBeforeInitDeviceShowsTheError()
         form.OpenFileDialog1.FileName = WaveFile()
         Answer("Open")
         For Each button As Button In {form.btnKeyActivate, form.btnReadKey, form.btnEmit, form.btnModeLEDOn, form.btnModeLEDOff,
