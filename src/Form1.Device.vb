@@ -7,8 +7,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Setting SelectedIndex here raises CBCaptureMode_SelectedIndexChanged before m_DeviceHandle
-    ''' is set. Index 0 maps to mode 0, which returns before any device call, so this is harmless
-    ''' before a device exists.
+    ''' is set. Index 0 maps to mode 0, which makes no device call, so this is harmless before a
+    ''' device exists.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -250,8 +250,7 @@ Partial Public Class Form1
         BtnExitDevice.Enabled = False
         BtnInitDevice.Enabled = True
 
-        ' Index 0 maps to mode 0, and the handler returns before any device call, so this only
-        ' resets the selection.
+        ' Index 0 maps to mode 0: the handler makes no device call and only disables capture.
         Me.CBCaptureMode.SelectedIndex = 0  'changing device possible in diff modes although capture not and command will fail
         m_PreviewStopped = True
 

@@ -20,8 +20,6 @@ Partial Public Class Form1
 
 
     Public Sub New()
-        ' Visual Basic requires the base constructor call to be the first statement in a
-        ' constructor.
         MyBase.New()
 
         ' These fields are set before InitializeComponent so that any handler raised while the
@@ -54,15 +52,11 @@ Partial Public Class Form1
 
     'Form ÊóÐ¼¢]Ì dispose̼­ ÝС ìð÷´Ä Í¨ÐÌ Dispose
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Managed components are released only when disposing is True. On the finalizer path,
-        ' disposing is False and they must not be touched.
         If disposing Then
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
         End If
-        ' The base call runs on both paths and comes last, after this class has released what it
-        ' owns.
         MyBase.Dispose(disposing)
     End Sub
 

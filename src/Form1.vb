@@ -6,10 +6,6 @@ Partial Public Class Form1
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' WithEvents lets handlers bind to this control with a Handles clause; assigning a different
-    ''' control to the field moves those handlers to the new one and away from the old.
-    ''' </summary>
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
@@ -209,10 +205,6 @@ Partial Public Class Form1
 
     Private m_overlayHandle As Integer
     Private m_DeviceHandle As Integer
-    ''' <summary>
-    ''' Nothing until assigned. Concatenation with &amp; treats Nothing as an empty string, but
-    ''' calling a String method on it throws.
-    ''' </summary>
     Private m_ErrMsg As String
     ''' <summary>
     ''' Defaults to False, so before any preview has run this reads as not stopped.
@@ -227,9 +219,6 @@ Partial Public Class Form1
     ''' must be released explicitly, and the pointer must not be used after release.
     ''' </summary>
     Private m_ImageData As IntPtr
-    ''' <summary>
-    ''' Integer fields default to 0 until assigned.
-    ''' </summary>
     Private m_minCount As Integer
     Private m_captureDir As Integer
     Private m_nCustomSegWidth As Integer
